@@ -1,0 +1,31 @@
+Imports System
+Imports System.Data
+Imports Microsoft.VisualBasic
+Imports System.Math
+
+Module EmployeeCardLib
+
+    Public Function InsertNewLog(ByVal conn As IDbConnection, ByVal cardID As String, ByVal inTime As Date) As Integer
+        Dim myid As Integer = -1
+        Dim cmd As String
+        Dim safeCardID As String = Replace(cardID, "'", "''")
+        cmd = "insert into EmployeeLog (cardID,intime) values ('" & safeCardID & "',#" & inTime & "#)"
+        GlobalLib.UpdateDB(conn, cmd)
+
+        ' The new ID is read back by card and in-time, so two logs for one card at the same time
+        ' return whichever row comes first.
+        cmd = "select ID from EmployeeLog where cardID= '" & safeCardID & "' and inTime = " & "#" & inTime & "#"
+        myid = GlobalLib.UpdateDBScalar(conn, cmd)
+        Return myid
+    End Function
+
+    Public Function LoadLogsByCardId(ByVal cardID As String) As DataRow()
+        ' This window excludes logs at exactly dtStartDate, while LoadAllLogs includes them.
+        Return logTable.Select("cardID='" & cardID & "' AND intime > #" & dtStartDate & "# AND intime <= # " & dtEndDate & "#")
+    End Function
+
+    Public Function LoadAllLogs() As DataRow()
+        Return logTable.Select("intime >= #" & dtStartDate & "# AND intime <= # " & dtEndDate & "#")
+    End Function
+
+End Module
