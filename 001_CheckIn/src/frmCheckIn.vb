@@ -216,7 +216,8 @@ Public Class frmCheckIn
     End Sub
 
     Private Sub nIcon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles nIcon.Click
-        If Me.WindowState = FormWindowState.Minimized Then
+        ' Under Mono a window hidden while minimized reads back as Normal, so hidden counts too.
+        If Me.WindowState = FormWindowState.Minimized Or Not Me.Visible Then
             Me.Visible = True
             Me.WindowState = FormWindowState.Normal
             TimerSwipe.Enabled = True

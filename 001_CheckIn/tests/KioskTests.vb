@@ -1,0 +1,113 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The kiosk's jobs, through frmCheckIn as the program starts it, against a Jalnoto.mdb made from
+''' the shipped schema beside the program.
+''' </summary>
+Public Class KioskTests
+    Implements IDisposable
+
+    Private ReadOnly dbFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Jalnoto.mdb")
+    Private kiosk As frmCheckIn
+
+    ''' <summary>
+    ''' The test host is the executable here, in another folder, so the connection string is pointed
+    ''' at the database beside the tests, with the backslash that GetProjectPath writes.
+    ''' </summary>
+    Public Sub New()
+        Dim connStr As Reflection.FieldInfo = GetType(frmCheckIn).Assembly.GetType("CheckIn.GlobalLib").GetField("_defaultConnStr", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        connStr.SetValue(Nothing, getDBURL().Replace(GetProjectPath("Jalnoto.mdb"), AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "\Jalnoto.mdb"))
+        MakeDatabase(dbFile)
+        Dim conn As IDbConnection = Nothing
+        InitDB(conn)
+        UpdateDB(conn, "insert into EmployeeCard values ('1001', 0, NULL, 12.5, 0)")
+        conn.Close()
+    End Sub
+
+    Public Shared Sub MakeDatabase(ByVal file As String)
+        IO.File.Delete(file)
+        Dim schema As String = IO.Path.Combine(IO.Path.GetDirectoryName(file), "Jalnoto.sql")
+        Dim sqlite As Process = Process.Start("sh", "-c ""sqlite3 '" & file & "' < '" & schema & "'""")
+        sqlite.WaitForExit()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If kiosk IsNot Nothing Then kiosk.Dispose()
+    End Sub
+
+    Private Function StartKiosk() As frmCheckIn
+        kiosk = New frmCheckIn()
+        kiosk.Show()
+        Application.DoEvents()
+        Return kiosk
+    End Function
+
+    Private Function Swipe(ByVal card As String) As String
+        kiosk.txbEntry.Text = "%" & card & "?"
+        Return CStr(kiosk.lbMessageBox.Items(0))
+    End Function
+
+    Private Function Query(ByVal sql As String) As DataTable
+        Dim conn As IDbConnection = Nothing
+        Dim table As DataTable = Nothing
+        InitDB(conn)
+        TableFill(conn, sql, table)
+        conn.Close()
+        Return table
+    End Function
+
+    <Fact>
+    Public Sub StartLoadsTheDatabaseAndWithoutItFails()
+        StartKiosk()
+        Assert.True(kiosk.TimerSwipe.Enabled)
+        Assert.Equal("Super User", employeeList.Find(0).FullName)
+        Assert.NotNull(CheckCardId("1001"))
+
+        IO.File.Delete(dbFile)
+        Assert.False(isDataBaseValid())
+    End Sub
+
+    <Fact>
+    Public Sub SwipeChecksInThenOut()
+        StartKiosk()
+        Assert.EndsWith("Card: 1001  Action: CHECK IN Successful!", Swipe("1001"))
+        Dim card As DataRow = Query("select * from EmployeeCard").Rows(0)
+        Dim visit As DataRow = Query("select * from EmployeeLog").Rows(0)
+        Assert.True(CBool(card("ischeckedin")))
+        Assert.Equal(visit("ID"), card("lastactionid"))
+        Assert.IsType(Of Date)(visit("intime"))
+        Assert.Equal(DBNull.Value, visit("outtime"))
+
+        Assert.EndsWith("Card: 1001  Action: CHECK OUT Successful!", Swipe("1001"))
+        card = Query("select * from EmployeeCard").Rows(0)
+        visit = Query("select * from EmployeeLog").Rows(0)
+        Assert.False(CBool(card("ischeckedin")))
+        Assert.Equal(-1, CInt(card("lastactionid")))
+        Assert.True(CDate(visit("outtime")) >= CDate(visit("intime")))
+    End Sub
+
+    <Fact>
+    Public Sub UnknownCardIsRefused()
+        StartKiosk()
+        Assert.EndsWith(" - Card ID: 9999 Error: invalid card.", Swipe("9999"))
+        Assert.Equal(0, Query("select * from EmployeeLog").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ClearMinimizeRestoreAndExit()
+        StartKiosk()
+        Swipe("9999")
+        kiosk.btnClearLog.PerformClick()
+        Assert.Equal(New Object() {"To check in or check out, swipe your card now."}, kiosk.lbMessageBox.Items.Cast(Of Object).ToArray())
+
+        kiosk.btnMinimize.PerformClick()
+        Assert.False(kiosk.Visible)
+        kiosk.GetType().GetMethod("nIcon_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(kiosk, {Nothing, EventArgs.Empty})
+        Assert.True(kiosk.Visible)
+        Assert.Equal(FormWindowState.Normal, kiosk.WindowState)
+
+        kiosk.btnClose.PerformClick()
+        Assert.True(kiosk.IsDisposed)
+    End Sub
+
+End Class

@@ -1,0 +1,14 @@
+#!/usr/bin/env bash
+# ./start.sh NAME: builds if needed and starts program NAME under Mono on the caller's display.
+set -euo pipefail
+. "$(dirname "$0")/setup.sh"
+name=${1:?usage: ./start.sh CheckIn}
+install_packages
+build_stubs
+build_solution
+out=$(dirname "$(ls "$ROOT"/0*/src/bin/Debug/net48/"$name".exe)")
+case $name in
+    CheckIn) make_jalnoto "$out" ;;
+esac
+cd "$out"
+exec mono "$name.exe"
