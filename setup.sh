@@ -2,10 +2,11 @@
 # stubs/ and the solution, and sets the environment the programs run in under Mono.
 ROOT=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 STUBS_OUT=$ROOT/stubs/build
+MYSQL_DIR=$ROOT/.mariadb
 export MONO_IOMAP=all ODBCSYSINI=$STUBS_OUT DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
 
 install_packages() {
-    local packages="mono-complete xvfb xdotool imagemagick gcc unixodbc unixodbc-dev libsqliteodbc sqlite3"
+    local packages="mono-complete xvfb xdotool imagemagick gcc unixodbc unixodbc-dev libsqliteodbc sqlite3 mariadb-server"
     local missing=$(dpkg-query -W -f='${Package} ${Status}\n' $packages 2>/dev/null | grep -v ' installed$' | cut -d' ' -f1)
     missing="$missing $(for p in $packages; do dpkg-query -W "$p" >/dev/null 2>&1 || echo "$p"; done)"
     if [ -n "${missing// /}" ]; then
@@ -31,4 +32,36 @@ build_solution() {
 # Makes the program's Jalnoto.mdb (an SQLite file here) from the shipped schema when none is there.
 make_jalnoto() {
     [ -f "$1/Jalnoto.mdb" ] || sqlite3 "$1/Jalnoto.mdb" < "$1/Jalnoto.sql"
+}
+
+# MariaDB on 127.0.0.1:3306 with its data in .mariadb/, run from a link named mysqld (the tools
+# look the server up by that process name), with the databases, accounts and POS schema the code
+# names. Table names are case-insensitive, as on the Windows servers the code was written for.
+start_mysql() {
+    local sql="mariadb --no-defaults --socket=$MYSQL_DIR/mysqld.sock -uroot"
+    if ! $sql -e 'select 1' >/dev/null 2>&1; then
+        mkdir -p "$MYSQL_DIR/bin"
+        [ -x "$MYSQL_DIR/bin/mysqld" ] || ln -f /usr/sbin/mariadbd "$MYSQL_DIR/bin/mysqld" 2>/dev/null \
+            || cp /usr/sbin/mariadbd "$MYSQL_DIR/bin/mysqld"
+        [ -d "$MYSQL_DIR/data/mysql" ] || mariadb-install-db --no-defaults --datadir="$MYSQL_DIR/data" \
+            --user=root --lower-case-table-names=1 --auth-root-authentication-method=socket >/dev/null
+        "$MYSQL_DIR/bin/mysqld" --no-defaults --basedir=/usr --datadir="$MYSQL_DIR/data" --user=root \
+            --bind-address=127.0.0.1 --port=3306 --socket="$MYSQL_DIR/mysqld.sock" \
+            --pid-file="$MYSQL_DIR/mysqld.pid" --log-error="$MYSQL_DIR/error.log" --lower-case-table-names=1 --character-set-server=utf8mb4 >/dev/null 2>&1 &
+        for _ in $(seq 60); do $sql -e 'select 1' >/dev/null 2>&1 && break; sleep 1; done
+    fi
+    $sql <<SQL
+ALTER USER root@localhost IDENTIFIED VIA unix_socket OR mysql_native_password USING PASSWORD('PASSWORD_PLACEHOLDER');
+DROP USER IF EXISTS ''@localhost, ''@'$(hostname)';
+CREATE DATABASE IF NOT EXISTS jalnoto;
+CREATE DATABASE IF NOT EXISTS appdb;
+CREATE USER IF NOT EXISTS jalnoto IDENTIFIED VIA mysql_native_password USING PASSWORD('YOUR_DB_PASSWORD') OR mysql_native_password USING PASSWORD('PASSWORD_PLACEHOLDER');
+GRANT ALL ON jalnoto.* TO jalnoto;
+CREATE USER IF NOT EXISTS appuser IDENTIFIED VIA mysql_native_password USING PASSWORD('YOUR_PASSWORD') OR mysql_native_password USING PASSWORD('<password>');
+GRANT ALL ON appdb.* TO appuser;
+SQL
+    for db in jalnoto appdb; do
+        [ "$($sql -N -e "select count(*) from information_schema.tables where table_schema='$db'")" != 0 ] \
+            || $sql "$db" < "$ROOT/pos.sql"
+    done
 }

@@ -9,6 +9,7 @@ build_solution
 out=$(dirname "$(ls "$ROOT"/0*/src/bin/Debug/net48/"$name".exe)")
 case $name in
     CheckIn) make_jalnoto "$out" ;;
+    *) start_mysql ;;
 esac
 cd "$out"
 exec mono "$name.exe"
