@@ -4,5 +4,6 @@ set -euo pipefail
 . "$(dirname "$0")/setup.sh"
 install_packages
 build_stubs
+start_mysql
 build_solution
 xvfb-run -a dotnet test "$ROOT/Pos.slnx" --no-build -nologo

@@ -1,0 +1,32 @@
+Imports System.Collections.Generic
+
+''' <summary>
+''' Answers the message boxes that the code under test shows: keeps each one's text and closes it
+''' with the next answer given, or OK when none is left. Lives while the test that made it runs.
+''' </summary>
+Public Class MessageBoxes
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    Private ReadOnly answers As Queue(Of DialogResult)
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private WithEvents poll As New Timer With {.Interval = 50}
+
+    Public Sub New(ByVal ParamArray answers() As DialogResult)
+        Me.answers = New Queue(Of DialogResult)(answers)
+        poll.Start()
+    End Sub
+
+    Private Sub poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles poll.Tick
+        For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If box.GetType().Name = "MessageBoxForm" AndAlso answered.Add(box) Then
+                Texts.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
+                box.DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        poll.Dispose()
+    End Sub
+End Class
