@@ -6,7 +6,7 @@ MYSQL_DIR=$ROOT/.mariadb
 export MONO_IOMAP=all ODBCSYSINI=$STUBS_OUT DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
 
 install_packages() {
-    local packages="mono-complete xvfb xdotool imagemagick gcc unixodbc unixodbc-dev libsqliteodbc sqlite3 mariadb-server"
+    local packages="mono-complete xvfb xdotool imagemagick gcc unixodbc unixodbc-dev libsqliteodbc sqlite3 mariadb-server cups printer-driver-cups-pdf poppler-utils"
     local missing=$(dpkg-query -W -f='${Package} ${Status}\n' $packages 2>/dev/null | grep -v ' installed$' | cut -d' ' -f1)
     missing="$missing $(for p in $packages; do dpkg-query -W "$p" >/dev/null 2>&1 || echo "$p"; done)"
     if [ -n "${missing// /}" ]; then
@@ -64,4 +64,12 @@ SQL
         [ "$($sql -N -e "select count(*) from information_schema.tables where table_schema='$db'")" != 0 ] \
             || $sql "$db" < "$ROOT/pos.sql"
     done
+}
+
+# The default printer is a stand-in: CUPS with cups-pdf, which writes each job as a PDF file into
+# the printing user's ~/PDF.
+start_cups() {
+    lpstat -r >/dev/null 2>&1 || { cupsd; sleep 1; }
+    lpstat -v PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+    lpadmin -d PDF
 }

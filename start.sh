@@ -8,7 +8,7 @@ build_stubs
 build_solution
 out=$(dirname "$(ls "$ROOT"/0*/src/bin/Debug/net48/"$name".exe)")
 case $name in
-    CheckIn) make_jalnoto "$out" ;;
+    CheckIn) make_jalnoto "$out"; start_cups ;;
     *) start_mysql ;;
 esac
 cd "$out"

@@ -5,5 +5,6 @@ set -euo pipefail
 install_packages
 build_stubs
 start_mysql
+start_cups
 build_solution
 xvfb-run -a dotnet test "$ROOT/Pos.slnx" --no-build -nologo

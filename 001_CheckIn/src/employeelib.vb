@@ -82,7 +82,6 @@ Module EmployeeLib
                 'Delete these rows
                 row.Delete()
             Next
-            logTable.AcceptChanges()
             'Delete employee card info
             dr.Delete()
             employeeTable.AcceptChanges()

@@ -24,6 +24,7 @@
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents gbEditEmployee As System.Windows.Forms.GroupBox
     Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnNewEmployee As System.Windows.Forms.Button
     Friend WithEvents btnDoRegister As System.Windows.Forms.Button
     Friend WithEvents btnViewReport As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
@@ -62,6 +63,7 @@
         Me.Label5 = New System.Windows.Forms.Label
         Me.btnViewReport = New System.Windows.Forms.Button
         Me.btnClose = New System.Windows.Forms.Button
+        Me.btnNewEmployee = New System.Windows.Forms.Button
         Me.Label8 = New System.Windows.Forms.Label
         Me.lbMessage = New System.Windows.Forms.Label
         Me.gbRegisterNew.SuspendLayout()
@@ -287,6 +289,15 @@
         Me.btnClose.Text = "Close"
         Me.btnClose.TextAlign = System.Drawing.ContentAlignment.BottomRight
         '
+        'btnNewEmployee
+        '
+        Me.btnNewEmployee.BackColor = System.Drawing.Color.BurlyWood
+        Me.btnNewEmployee.Location = New System.Drawing.Point(440, 58)
+        Me.btnNewEmployee.Name = "btnNewEmployee"
+        Me.btnNewEmployee.Size = New System.Drawing.Size(104, 32)
+        Me.btnNewEmployee.TabIndex = 13
+        Me.btnNewEmployee.Text = "New Employee"
+        '
         'Label8
         '
         Me.Label8.Location = New System.Drawing.Point(24, 16)
@@ -316,6 +327,7 @@
         Me.Controls.Add(Me.lbMessage)
         Me.Controls.Add(Me.Label8)
         Me.Controls.Add(Me.btnClose)
+        Me.Controls.Add(Me.btnNewEmployee)
         Me.Controls.Add(Me.btnViewReport)
         Me.Controls.Add(Me.btnRegisterNew)
         Me.Controls.Add(Me.cbEmployees)

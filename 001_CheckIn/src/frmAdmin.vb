@@ -285,6 +285,10 @@ Public Class frmAdmin
         End If
     End Sub
 
+    Private Sub btnNewEmployee_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewEmployee.Click
+        Call New frmAdminNewEmp().ShowDialog()
+    End Sub
+
     Private Sub btnViewReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewReport.Click
         If cbEmployees.SelectedIndex() >= 0 Then
             ' This passes the position in cbEmployees, not the staffID.

@@ -7,28 +7,10 @@
 Public Class KioskTests
     Implements IDisposable
 
-    Private ReadOnly dbFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Jalnoto.mdb")
     Private kiosk As frmCheckIn
 
-    ''' <summary>
-    ''' The test host is the executable here, in another folder, so the connection string is pointed
-    ''' at the database beside the tests, with the backslash that GetProjectPath writes.
-    ''' </summary>
     Public Sub New()
-        Dim connStr As Reflection.FieldInfo = GetType(frmCheckIn).Assembly.GetType("CheckIn.GlobalLib").GetField("_defaultConnStr", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-        connStr.SetValue(Nothing, getDBURL().Replace(GetProjectPath("Jalnoto.mdb"), AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "\Jalnoto.mdb"))
-        MakeDatabase(dbFile)
-        Dim conn As IDbConnection = Nothing
-        InitDB(conn)
-        UpdateDB(conn, "insert into EmployeeCard values ('1001', 0, NULL, 12.5, 0)")
-        conn.Close()
-    End Sub
-
-    Public Shared Sub MakeDatabase(ByVal file As String)
-        IO.File.Delete(file)
-        Dim schema As String = IO.Path.Combine(IO.Path.GetDirectoryName(file), "Jalnoto.sql")
-        Dim sqlite As Process = Process.Start("sh", "-c ""sqlite3 '" & file & "' < '" & schema & "'""")
-        sqlite.WaitForExit()
+        MakeJalnoto()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -47,15 +29,6 @@ Public Class KioskTests
         Return CStr(kiosk.lbMessageBox.Items(0))
     End Function
 
-    Private Function Query(ByVal sql As String) As DataTable
-        Dim conn As IDbConnection = Nothing
-        Dim table As DataTable = Nothing
-        InitDB(conn)
-        TableFill(conn, sql, table)
-        conn.Close()
-        Return table
-    End Function
-
     <Fact>
     Public Sub StartLoadsTheDatabaseAndWithoutItFails()
         StartKiosk()
@@ -63,7 +36,7 @@ Public Class KioskTests
         Assert.Equal("Super User", employeeList.Find(0).FullName)
         Assert.NotNull(CheckCardId("1001"))
 
-        IO.File.Delete(dbFile)
+        IO.File.Delete(DbFile)
         Assert.False(isDataBaseValid())
     End Sub
 
