@@ -6,7 +6,7 @@ name=${1:?usage: ./start.sh CheckIn}
 install_packages
 build_stubs
 build_solution
-out=$(dirname "$(ls "$ROOT"/0*/src/bin/Debug/net48/"$name".exe)")
+out=$(dirname "$(ls "$ROOT"/0*/{src,example}/bin/Debug/net48/"$name".exe 2>/dev/null)")
 case $name in
     CheckIn) make_jalnoto "$out"; start_cups ;;
     *) start_mysql ;;
