@@ -3,7 +3,8 @@
  * Registered with unixODBC as "Microsoft Access Driver (*.mdb)"; an .mdb file is an SQLite
  * database. Every call goes on to Debian's SQLite ODBC driver (linked in, so the driver manager
  * finds the untouched functions there); only what Access does and that driver doesn't is done here:
- *  - SQLDriverConnect opens the file named by DBQ= (backslashes read as /) and never creates it;
+ *  - SQLDriverConnect opens the file named by DBQ= (backslashes read as /), and only when it is a
+ *    database: it never creates one, and refuses a file of another kind;
  *  - SQLExecDirect and SQLPrepare turn Access date literals #M/D/YYYY H:MM:SS [AM|PM]# into
  *    'YYYY-MM-DD HH:MM:SS.000', the form the SQLite driver writes a bound timestamp in.
  */
@@ -49,14 +50,20 @@ SQLRETURN SQL_API SQLDriverConnect(SQLHDBC dbc, SQLHWND hwnd, SQLCHAR *in, SQLSM
     size_t n = inlen == SQL_NTS ? strlen((char *)in) : (size_t)inlen, len = 0;
     char *given = strndup((char *)in, n);
     const char *dbq = connection_string_value(given, "DBQ", &len);
-    char *conn = malloc(len + 32);
-    sprintf(conn, "Database=%.*s;NoCreat=1;", (int)len, dbq ? dbq : "");
-    for (char *p = conn; *p; p++)
+    char *path = strndup(dbq ? dbq : "", len), *conn = malloc(len + 32), header[16] = "";
+    for (char *p = path; *p; p++)
         if (*p == '\\')
             *p = '/';
-    SQLRETURN rc = next(dbc, hwnd, (SQLCHAR *)conn, SQL_NTS, out, outmax, outlen,
-                        SQL_DRIVER_NOPROMPT);
+    FILE *file = fopen(path, "rb");
+    if (file) {
+        fread(header, 1, sizeof header, file);
+        fclose(file);
+    }
+    sprintf(conn, "Database=%s;NoCreat=1;", path);
+    SQLRETURN rc = memcmp(header, "SQLite format 3", sizeof header) != 0 ? SQL_ERROR
+        : next(dbc, hwnd, (SQLCHAR *)conn, SQL_NTS, out, outmax, outlen, SQL_DRIVER_NOPROMPT);
     free(conn);
+    free(path);
     free(given);
     return rc;
 }
