@@ -3,7 +3,7 @@
 ROOT=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 STUBS_OUT=$ROOT/stubs/build
 MYSQL_DIR=$ROOT/.mariadb
-export MONO_IOMAP=all ODBCSYSINI=$STUBS_OUT DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
+export PATH="$ROOT/stubs:$PATH" MONO_IOMAP=all ODBCSYSINI=$STUBS_OUT DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
 
 install_packages() {
     local packages="mono-complete xvfb xdotool imagemagick gcc unixodbc unixodbc-dev libsqliteodbc sqlite3 mariadb-server cups printer-driver-cups-pdf poppler-utils"
@@ -35,14 +35,17 @@ make_jalnoto() {
 }
 
 # MariaDB on 127.0.0.1:3306 with its data in .mariadb/, run from a link named mysqld (the tools
-# look the server up by that process name), with the databases, accounts and POS schema the code
-# names. Table names are case-insensitive, as on the Windows servers the code was written for.
+# look the server up by that process name) beside the clients mysqldump and mysql, with the
+# databases, accounts and POS schema the code names. Table names are case-insensitive, as on the
+# Windows servers the code was written for.
 start_mysql() {
     local sql="mariadb --no-defaults --socket=$MYSQL_DIR/mysqld.sock -uroot"
     if ! $sql -e 'select 1' >/dev/null 2>&1; then
         mkdir -p "$MYSQL_DIR/bin"
         [ -x "$MYSQL_DIR/bin/mysqld" ] || ln -f /usr/sbin/mariadbd "$MYSQL_DIR/bin/mysqld" 2>/dev/null \
             || cp /usr/sbin/mariadbd "$MYSQL_DIR/bin/mysqld"
+        ln -sf /usr/bin/mariadb-dump "$MYSQL_DIR/bin/mysqldump"
+        ln -sf /usr/bin/mariadb "$MYSQL_DIR/bin/mysql"
         [ -d "$MYSQL_DIR/data/mysql" ] || mariadb-install-db --no-defaults --datadir="$MYSQL_DIR/data" \
             --user=root --lower-case-table-names=1 --auth-root-authentication-method=socket >/dev/null
         "$MYSQL_DIR/bin/mysqld" --no-defaults --basedir=/usr --datadir="$MYSQL_DIR/data" --user=root \
@@ -64,6 +67,10 @@ SQL
         [ "$($sql -N -e "select count(*) from information_schema.tables where table_schema='$db'")" != 0 ] \
             || $sql "$db" < "$ROOT/pos.sql"
     done
+}
+
+stop_mysql() {
+    mariadb-admin --no-defaults --socket="$MYSQL_DIR/mysqld.sock" -uroot shutdown 2>/dev/null || true
 }
 
 # The default printer is a stand-in: CUPS with cups-pdf, which writes each job as a PDF file into

@@ -148,7 +148,7 @@ namespace postool
             return nmydatatable;
         }//mysqlTableFill
 
-        public static void TableFill(IDbConnection conn, String cmd, DataTable mydatatable, IDbTransaction trans)
+        public static void TableFill(IDbConnection conn, String cmd, DataTable mydatatable, IDbTransaction trans = null)
         {
             GlobalFunctions.WriteDebugLog(" Table Fill: " + cmd);
 
@@ -252,7 +252,7 @@ namespace postool
         /// <param name="conn"></param>
         /// <param name="cmd"></param>
         /// <param name="trans"></param>
-        public static int UpdateDB(IDbConnection conn, String cmd, IDbTransaction trans)
+        public static int UpdateDB(IDbConnection conn, String cmd, IDbTransaction trans = null)
         {
             // Updates and inserts go to the credit log file rather than the debug log.
             GlobalFunctions.WriteLog(" Update DB: " + cmd, CNN.CreditLogFile);

@@ -341,7 +341,7 @@ namespace postool
             {
                 try
                 {
-                   this.textBox3.Text = proces[0].MainModule.FileName.Replace("\\mysqld.exe", "");
+                   this.textBox3.Text = Path.GetDirectoryName(proces[0].MainModule.FileName);
                 }
                 catch 
                 {
@@ -594,7 +594,7 @@ namespace postool
                     label2.Visible = true;
                     label2.Text = "正在生成数据...";
                     this.Refresh();
-                    int ii = System.Windows.Forms.Application.ExecutablePath.LastIndexOf("\\");
+                    int ii = System.Windows.Forms.Application.ExecutablePath.LastIndexOf(Path.DirectorySeparatorChar);
                     string filepath1 = System.Windows.Forms.Application.ExecutablePath.Substring(0, ii);
                     string recfile = System.DateTime.Now.ToString("yyyyMMddHHmmss");
 
