@@ -48,9 +48,10 @@ start_mysql() {
         ln -sf /usr/bin/mariadb "$MYSQL_DIR/bin/mysql"
         [ -d "$MYSQL_DIR/data/mysql" ] || mariadb-install-db --no-defaults --datadir="$MYSQL_DIR/data" \
             --user=root --lower-case-table-names=1 --auth-root-authentication-method=socket >/dev/null
-        "$MYSQL_DIR/bin/mysqld" --no-defaults --basedir=/usr --datadir="$MYSQL_DIR/data" --user=root \
+        (setsid "$MYSQL_DIR/bin/mysqld" --no-defaults --basedir=/usr --datadir="$MYSQL_DIR/data" --user=root \
             --bind-address=127.0.0.1 --port=3306 --socket="$MYSQL_DIR/mysqld.sock" \
-            --pid-file="$MYSQL_DIR/mysqld.pid" --log-error="$MYSQL_DIR/error.log" --lower-case-table-names=1 --character-set-server=utf8mb4 >/dev/null 2>&1 &
+            --pid-file="$MYSQL_DIR/mysqld.pid" --log-error="$MYSQL_DIR/error.log" --lower-case-table-names=1 \
+            --character-set-server=utf8mb4 >/dev/null 2>&1 &)
         for _ in $(seq 60); do $sql -e 'select 1' >/dev/null 2>&1 && break; sleep 1; done
     fi
     $sql <<SQL
@@ -69,8 +70,11 @@ SQL
     done
 }
 
+# Returns once the server process has ended, as Windows' `net stop` does.
 stop_mysql() {
+    local pid=$(cat "$MYSQL_DIR/mysqld.pid" 2>/dev/null)
     mariadb-admin --no-defaults --socket="$MYSQL_DIR/mysqld.sock" -uroot shutdown 2>/dev/null || true
+    while [ -n "$pid" ] && kill -0 "$pid" 2>/dev/null; do sleep 0.2; done
 }
 
 # The default printer is a stand-in: CUPS with cups-pdf, which writes each job as a PDF file into

@@ -358,13 +358,13 @@ namespace postool
             else
             {
                 Process[] mysnt = Process.GetProcessesByName("mysqld-nt");
+                if (mysnt.Length > 0)
+                {
                 this.btStartMysql.Enabled = false;
                 this.btStopMysql.Enabled = false;
                 this.btStartMysql.Visible = false ;
                 this.btStopMysql.Visible = false;
                 
-                if (mysnt.Length > 0)
-                {
                     try
                     {
                         this.textBox3.Text = mysnt[0].MainModule.FileName.Replace("\\mysqld-nt.exe", "");
