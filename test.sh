@@ -7,4 +7,4 @@ build_stubs
 start_mysql
 start_cups
 build_solution
-xvfb-run -a dotnet test "$ROOT/Pos.slnx" --no-build -nologo
+xvfb-run -a dotnet test "$ROOT/Pos.slnx" --no-build -nologo -m:1

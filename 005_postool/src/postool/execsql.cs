@@ -1081,7 +1081,9 @@ namespace postool
             { 
                 try 
                 {
-                    dataGridView1.Rows.RemoveAt(rowl);
+                    DataRowView removed = (DataRowView)dataGridView1.Rows[rowl].DataBoundItem;
+                    dataGridView1.CurrentCell = null; // Mono neither deletes the bound row on Rows.RemoveAt nor moves the current cell off it
+                    removed.Delete();
                     this.btTbSave.Enabled = true;
                     this.btDisChange.Enabled = true;
                 }
