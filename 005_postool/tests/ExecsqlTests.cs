@@ -27,6 +27,8 @@ namespace postool.Tests
         public ExecsqlTests()
         {
             Directory.CreateDirectory(folder);
+            // The file dialogs first open on the desktop folder, and stop on a message when it is missing.
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop));
             // The tables that UPdateDataBase adds and the order clean-up empties, as test data.
             Execute("CREATE DATABASE IF NOT EXISTS jalnotolog; DELETE FROM zipmap; DELETE FROM employee; DELETE FROM orders; DELETE FROM customer;"
                 + "CREATE TABLE IF NOT EXISTS suborders (OrderID INT); CREATE TABLE IF NOT EXISTS cashierloginfo (logid INT);"
