@@ -80,7 +80,7 @@ stop_mysql() {
 # The default printer is a stand-in: CUPS with cups-pdf, which writes each job as a PDF file into
 # the printing user's ~/PDF.
 start_cups() {
-    lpstat -r >/dev/null 2>&1 || { cupsd; sleep 1; }
+    lpstat -r 2>/dev/null | grep -q "scheduler is running" || { cupsd; sleep 1; }
     lpstat -v PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
     lpadmin -d PDF
 }

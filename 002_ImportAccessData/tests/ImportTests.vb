@@ -7,7 +7,7 @@
 Public Class ImportTests
     Implements IDisposable
 
-    Private Const Root As String = "server=127.0.0.1;user id=root;password=PASSWORD_PLACEHOLDER;database=imptest"
+    Private ReadOnly db As New PosDatabase("imptest", "INSERT INTO customer (CustomerID, Name) VALUES (999, 'old');")
     Private ReadOnly folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "import" & Guid.NewGuid().ToString("N"))
     Private ReadOnly form As New frmMain()
 
@@ -15,11 +15,6 @@ Public Class ImportTests
         IO.Directory.CreateDirectory(folder)
         Process.Start("sh", "-c ""sqlite3 '" & folder & "/source.mdb' < '" & AppDomain.CurrentDomain.BaseDirectory & "/source.sql'""").WaitForExit()
         IO.File.WriteAllText(IO.Path.Combine(folder, "broken.mdb"), "not a database")
-        Using conn As New MySqlConnection(Root.Replace("database=imptest", "database=mysql"))
-            conn.Open()
-            Call New MySqlCommand("DROP DATABASE IF EXISTS imptest; CREATE DATABASE imptest; USE imptest; " & IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pos.sql")) &
-                                  "INSERT INTO customer (CustomerID, Name) VALUES (999, 'old');", conn).ExecuteNonQuery()
-        End Using
         form.Show()
         form.txtserver.Text = "127.0.0.1"
         form.txtuserid.Text = "root"
@@ -31,15 +26,6 @@ Public Class ImportTests
         form.Dispose()
         IO.Directory.Delete(folder, True)
     End Sub
-
-    Private Shared Function Query(ByVal sql As String) As DataTable
-        Dim table As New DataTable
-        Using conn As New MySqlConnection(Root)
-            conn.Open()
-            table.Load(New MySqlCommand(sql, conn).ExecuteReader())
-        End Using
-        Return table
-    End Function
 
     ''' <summary>
     ''' Picks the file in the program's file dialog, gives the password dialog an empty password
@@ -88,19 +74,19 @@ Public Class ImportTests
         ChooseDatabase("source.mdb")
         Assert.Equal({" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Data exported successfully!"}, Import())
 
-        Dim boss As DataRow = Query("select * from employee where staffID = 0").Rows(0)
+        Dim boss As DataRow = db.Query("select * from employee where staffID = 0").Rows(0)
         Assert.Equal("a\b'c", boss("comments"))
         Assert.Equal("", boss("Lname"))
-        Assert.Equal(#3/5/2024 9:07:03 AM#, boss("StartDate"))
-        Dim ann As DataRow = Query("select * from employee where staffID = 7").Rows(0)
+        Assert.Equal(#3/5/2024 9:07:03 AM#, Convert.ToDateTime(boss("StartDate")))
+        Dim ann As DataRow = db.Query("select * from employee where staffID = 7").Rows(0)
         Assert.Equal({"", "", "False"}, {CStr(ann("phone")), CStr(ann("password")), CStr(ann("Gender"))})
         Assert.Equal(DBNull.Value, ann("StartDate"))
 
-        Dim combo As DataRow = Query("select * from comboinfo").Rows(0)
+        Dim combo As DataRow = db.Query("select * from comboinfo").Rows(0)
         Assert.Equal({"1", "M'1", "0"}, {CStr(combo("ID")), CStr(combo("MenuID")), CStr(combo("SectionId"))})
-        Assert.Equal("12 Back\Slash St", Query("select Street from customer where CustomerID = 1").Rows(0)(0))
-        Assert.Equal(305, Query("select * from customer").Rows.Count)
-        Assert.Equal("Hot \ fresh", Query("select ItemDesc from submenu").Rows(0)(0))
+        Assert.Equal("12 Back\Slash St", db.Query("select Street from customer where CustomerID = 1").Rows(0)(0))
+        Assert.Equal(305, db.Query("select * from customer").Rows.Count)
+        Assert.Equal("Hot \ fresh", db.Query("select ItemDesc from submenu").Rows(0)(0))
     End Sub
 
     <Fact>
@@ -113,7 +99,7 @@ Public Class ImportTests
 
         form.txtpassword.Text = "PASSWORD_PLACEHOLDER"
         Assert.Single(Import(DialogResult.Cancel))
-        Assert.Equal("old", Query("select Name from customer").Rows.Cast(Of DataRow).Single()(0))
+        Assert.Equal("old", db.Query("select Name from customer").Rows.Cast(Of DataRow).Single()(0))
     End Sub
 
     <Fact>

@@ -7,15 +7,10 @@
 Public Class UpgradeTests
     Implements IDisposable
 
-    Private Const Root As String = "server=127.0.0.1;user id=root;password=PASSWORD_PLACEHOLDER;database=updtest;Allow Zero Datetime=true"
+    Private ReadOnly db As New PosDatabase("updtest", "DROP DATABASE IF EXISTS jalnotolog;")
     Private ReadOnly form As New frmMain()
 
     Public Sub New()
-        Dim conn As New MySqlConnection(Root.Replace("database=updtest", "database=mysql"))
-        conn.Open()
-        Dim cmd As New MySqlCommand("DROP DATABASE IF EXISTS updtest; DROP DATABASE IF EXISTS jalnotolog; CREATE DATABASE updtest; USE updtest; " & IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pos.sql")), conn)
-        cmd.ExecuteNonQuery()
-        conn.Close()
         form.Show()
         form.txtserver.Text = "127.0.0.1"
         form.txtuserid.Text = "root"
@@ -27,22 +22,6 @@ Public Class UpgradeTests
         form.Dispose()
     End Sub
 
-    Private Shared Function Query(ByVal sql As String) As DataTable
-        Dim table As New DataTable
-        Using conn As New MySqlConnection(Root)
-            conn.Open()
-            table.Load(New MySqlCommand(sql, conn).ExecuteReader())
-        End Using
-        Return table
-    End Function
-
-    Private Shared Sub Execute(ByVal sql As String)
-        Using conn As New MySqlConnection(Root)
-            conn.Open()
-            Call New MySqlCommand(sql, conn).ExecuteNonQuery()
-        End Using
-    End Sub
-
     Private Function Upgrade(ByVal ParamArray answers() As DialogResult) As List(Of String)
         Using boxes As New MessageBoxes(answers)
             form.bnDBOk.PerformClick()
@@ -50,8 +29,8 @@ Public Class UpgradeTests
         End Using
     End Function
 
-    Private Shared Function Columns(ByVal table As String) As String()
-        Return Query("show columns from " & table).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+    Private Function Columns(ByVal table As String) As String()
+        Return db.Query("show columns from " & table).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
     End Function
 
     <Fact>
@@ -72,10 +51,10 @@ Public Class UpgradeTests
         Assert.Contains("Message", Columns("jalnotolog.jalnotolog"))
 
         Assert.Equal(2, Upgrade().Count)
-        Assert.Equal(24, Query("select * from paymenttypeselect").Rows.Count)
-        Assert.Equal(1, Query("select * from sequence").Rows.Count)
-        Assert.Equal(10, Query("select * from buffetconfig").Rows.Count)
-        Assert.Equal(9, Query("select * from managerright").Rows.Count)
+        Assert.Equal(24, db.Query("select * from paymenttypeselect").Rows.Count)
+        Assert.Equal(1, db.Query("select * from sequence").Rows.Count)
+        Assert.Equal(10, db.Query("select * from buffetconfig").Rows.Count)
+        Assert.Equal(9, db.Query("select * from managerright").Rows.Count)
     End Sub
 
     <Fact>
@@ -88,19 +67,19 @@ Public Class UpgradeTests
         form.txtpassword.Text = "PASSWORD_PLACEHOLDER"
         Assert.Single(Upgrade(DialogResult.Cancel))
         Assert.Equal(6, Columns("coupon").Length)
-        Assert.DoesNotContain("sequence", Query("show tables").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        Assert.DoesNotContain("sequence", db.Query("show tables").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Sub
 
     <Fact>
     Public Sub CouponIsDroppedOnlyBelowSevenColumnsAndSeedsOnlyEmptyTables()
-        Execute("DROP TABLE coupon; CREATE TABLE coupon (a INT, b INT, c INT, d INT, e INT, f INT, g INT); INSERT INTO coupon VALUES (1,2,3,4,5,6,7);" &
+        db.Execute("DROP TABLE coupon; CREATE TABLE coupon (a INT, b INT, c INT, d INT, e INT, f INT, g INT); INSERT INTO coupon VALUES (1,2,3,4,5,6,7);" &
                 "CREATE TABLE paymenttypeselect (`name` VARCHAR(12) NOT NULL PRIMARY KEY, `Val` TINYINT(1) NOT NULL DEFAULT 0); INSERT INTO paymenttypeselect VALUES ('Cash', 1);" &
                 "CREATE TABLE sequence (id INT NOT NULL); INSERT INTO sequence VALUES (5)")
         Upgrade()
         Assert.Equal(7, Columns("coupon").Length)
-        Assert.Equal(1, Query("select * from coupon").Rows.Count)
-        Assert.Equal(1, Query("select * from paymenttypeselect").Rows.Count)
-        Assert.Equal(5, CInt(Query("select * from sequence").Rows(0)(0)))
+        Assert.Equal(1, db.Query("select * from coupon").Rows.Count)
+        Assert.Equal(1, db.Query("select * from paymenttypeselect").Rows.Count)
+        Assert.Equal(5, CInt(db.Query("select * from sequence").Rows(0)(0)))
     End Sub
 
     <Fact>
@@ -112,7 +91,7 @@ Public Class UpgradeTests
     Public Sub GetStructionInfoKeepsTheFirstColumnAsName()
         Dim conn As IDbConnection = Nothing
         Dim table As DataTable = Nothing
-        InitMysqlDB(conn, Root)
+        InitMysqlDB(conn, db.ConnStr)
         GetStructionInfo(conn, "show columns from zipmap", table)
         Assert.Equal({"zipcode", "cityname", "charge"}, table.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name"))))
 
