@@ -6,10 +6,11 @@ MYSQL_DIR=$ROOT/.mariadb
 export PATH="$ROOT/stubs:$PATH" MONO_IOMAP=all ODBCSYSINI=$STUBS_OUT DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
 
 install_packages() {
-    local packages="mono-complete xvfb xdotool imagemagick gcc unixodbc unixodbc-dev libsqliteodbc sqlite3 mariadb-server cups printer-driver-cups-pdf poppler-utils"
-    local missing=$(dpkg-query -W -f='${Package} ${Status}\n' $packages 2>/dev/null | grep -v ' installed$' | cut -d' ' -f1)
-    missing="$missing $(for p in $packages; do dpkg-query -W "$p" >/dev/null 2>&1 || echo "$p"; done)"
-    if [ -n "${missing// /}" ]; then
+    local p missing=""
+    for p in mono-complete xvfb gcc unixodbc unixodbc-dev libsqliteodbc sqlite3 mariadb-server cups printer-driver-cups-pdf poppler-utils; do
+        dpkg-query -W -f='${Status}' "$p" 2>/dev/null | grep -q "ok installed" || missing="$missing $p"
+    done
+    if [ -n "$missing" ]; then
         apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
     fi
 }
