@@ -11,7 +11,7 @@ install_packages() {
         dpkg-query -W -f='${Status}' "$p" 2>/dev/null | grep -q "ok installed" || missing="$missing $p"
     done
     if [ -n "$missing" ]; then
-        apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
+        apt-get update -qq && env -u ODBCSYSINI DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
     fi
 }
 
