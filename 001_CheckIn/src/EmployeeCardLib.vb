@@ -20,8 +20,7 @@ Module EmployeeCardLib
     End Function
 
     Public Function LoadLogsByCardId(ByVal cardID As String) As DataRow()
-        ' This window excludes logs at exactly dtStartDate, while LoadAllLogs includes them.
-        Return logTable.Select("cardID='" & cardID & "' AND intime > #" & dtStartDate & "# AND intime <= # " & dtEndDate & "#")
+        Return logTable.Select("cardID='" & cardID & "' AND intime >= #" & dtStartDate & "# AND intime <= # " & dtEndDate & "#")
     End Function
 
     Public Function LoadAllLogs() As DataRow()

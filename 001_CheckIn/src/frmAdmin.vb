@@ -287,6 +287,11 @@ Public Class frmAdmin
 
     Private Sub btnNewEmployee_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewEmployee.Click
         Call New frmAdminNewEmp().ShowDialog()
+        Dim db As System.Data.IDbConnection
+        InitDB(db)
+        MainLib.LoadEmployeesData(db)
+        db.Close()
+        frmAdmin_Load(Me, EventArgs.Empty)
     End Sub
 
     Private Sub btnViewReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewReport.Click

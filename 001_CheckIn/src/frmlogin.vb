@@ -153,9 +153,9 @@ Public Class frmlogin
                     _WaiterID = staff(0)("staffID")
                     _role = staff(0)("role")
                     _password = txtpw.Text
-                    ' Hide ends ShowDialog but leaves the instance alive, so callers can still
-                    ' read password, WaiterID and role.
-                    Me.Hide()
+                    ' Setting DialogResult ends ShowDialog, as Cancel does, but leaves the instance
+                    ' alive, so callers can still read password, WaiterID and role.
+                    Me.DialogResult = DialogResult.OK
                 End If
         End Select
     End Sub

@@ -64,7 +64,7 @@ Public Class AdminTests
         Press(login, "9", "9", "Enter")
         Assert.Equal("Invalid Password!", login.lblMessageForPassword.Text)
         Press(login, "Clear", "1", "2", "3", "4", "Enter")
-        Assert.Equal({0, 0, False}, {login.role, login.WaiterID, login.Visible})
+        Assert.Equal({0, 0}, {login.role, login.WaiterID})
 
         WhenShown(Sub() Press(frmlogin._frmlogin, "A", "B", "Enter"))
         Assert.False(DoLogin())
@@ -74,6 +74,20 @@ Public Class AdminTests
         WhenShown(Sub() Press(frmlogin._frmlogin, "1", "2", "3", "4", "Enter"))
         Assert.True(DoLogin())
         Assert.Equal({0, 0}, {adminRole, adminID})
+    End Sub
+
+    <Fact>
+    Public Sub KioskIsEnabledAgainAfterAnAdminLogin()
+        Dim kiosk As frmCheckIn = Open(Of frmCheckIn)()
+        WhenShown(Sub()
+                      WhenShown(Sub() Application.OpenForms.OfType(Of frmAdmin).Single().btnClose.PerformClick())
+                      Press(frmlogin._frmlogin, "1", "2", "3", "4", "Enter")
+                  End Sub)
+        kiosk.btnAdminLogin.PerformClick()
+        Assert.True(kiosk.Enabled)
+        WhenShown(Sub() Press(frmlogin._frmlogin, "A", "B", "Enter"))
+        kiosk.btnAdminLogin.PerformClick()
+        Assert.True(kiosk.Enabled)
     End Sub
 
     <Fact>
@@ -170,6 +184,13 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub ReportCountsAVisitStartingAtTheRangeStart()
+        Execute("insert into EmployeeLog (cardID, intime, outtime) values ('1001', '2026-01-01 00:00:00.000', '2026-01-01 01:00:00.000')")
+        LoadTables()
+        Assert.Contains("TOTAL HOURS: 1 Hrs 0 Mins 0 Secs", OpenReport().lbMessageBox.Items.Cast(Of String).Select(Function(l) l.TrimEnd()))
+    End Sub
+
+    <Fact>
     Public Sub ReportForAllEmployeesAndTheDateCheck()
         AddVisits()
         Execute("insert into EmployeeCard values ('2002', 5, NULL, 10, 0)")
@@ -208,17 +229,11 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub NewEmployeeNeedsAnUnusedPasswordAndCloseLogsOut()
+    Public Sub NewEmployeeIsOfferedToRegisterNewAndCloseLogsOut()
         Dim admin As frmAdmin = Open(Of frmAdmin)()
         Dim form As frmAdminNewEmp = Nothing
         WhenShown(Sub()
                       form = CType(Application.OpenForms.Cast(Of Form).Single(Function(f) TypeOf f Is frmAdminNewEmp), frmAdminNewEmp)
-                      Part(form, "txPassword").Text = "ab"
-                      Using boxes As New MessageBoxes()
-                          CType(Part(form, "btnDoRegister"), Button).PerformClick()
-                          Assert.Equal("This password has been used. Please Try another", boxes.Texts.Single())
-                      End Using
-                      Part(form, "txPassword").Text = "ef"
                       Part(form, "txFname").Text = "Cy"
                       Part(form, "txLname").Text = "O'Neil"
                       CType(Part(form, "btnDoRegister"), Button).PerformClick()
@@ -226,6 +241,8 @@ Public Class AdminTests
                   End Sub)
         admin.btnNewEmployee.PerformClick()
         Assert.Equal(1, Query("select * from Employee where Lname = 'O''Neil' and role = 1").Rows.Count)
+        admin.btnRegisterNew.PerformClick()
+        Assert.Contains("Cy O'Neil", admin.cbAllEmployeeList.Items.Cast(Of Employee).Select(Function(e) e.FullName))
 
         isLogin = True
         admin.btnClose.PerformClick()

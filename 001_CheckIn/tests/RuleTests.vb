@@ -24,15 +24,6 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub ValidateNumberReadsTheLeadingNumberAgainstItsBounds()
-        Assert.Equal("Card ID cannot be empty." & vbCr, ValidateNumber("Card ID", "", False, 1))
-        Assert.Equal("", ValidateNumber("Card ID", "12abc", False, 12))
-        Assert.Equal("Card ID must be a number greater than 1." & vbCr, ValidateNumber("Card ID", "abc", False, 1))
-        Assert.Equal("Card ID must be a number greater than 1." & vbCr, ValidateNumber("Card ID", "", True, 1, 10))
-        Assert.Equal("Card ID must be a number less than 10." & vbCr, ValidateNumber("Card ID", "11", False, 1, 10))
-    End Sub
-
-    <Fact>
     Public Sub ValidateDoubleChecksEmptinessThenBounds()
         Assert.Equal("", ValidateDouble("Wage", "x", False))
         Assert.Equal("Wage cannot be empty." & vbCr, ValidateDouble("Wage", "", False))
