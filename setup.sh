@@ -60,7 +60,7 @@ ALTER USER root@localhost IDENTIFIED VIA unix_socket OR mysql_native_password US
 DROP USER IF EXISTS ''@localhost, ''@'$(hostname)';
 CREATE DATABASE IF NOT EXISTS jalnoto;
 CREATE DATABASE IF NOT EXISTS appdb;
-CREATE USER IF NOT EXISTS jalnoto IDENTIFIED VIA mysql_native_password USING PASSWORD('YOUR_DB_PASSWORD') OR mysql_native_password USING PASSWORD('PASSWORD_PLACEHOLDER');
+CREATE USER IF NOT EXISTS jalnoto IDENTIFIED VIA mysql_native_password USING PASSWORD('PASSWORD_PLACEHOLDER');
 GRANT ALL ON jalnoto.* TO jalnoto;
 CREATE USER IF NOT EXISTS appuser IDENTIFIED VIA mysql_native_password USING PASSWORD('YOUR_PASSWORD') OR mysql_native_password USING PASSWORD('<password>');
 GRANT ALL ON appdb.* TO appuser;

@@ -15,12 +15,14 @@ using Xunit;
 namespace postool.Tests
 {
     /// <summary>
-    /// The database tool's buttons, clicked on its own window against the jalnoto database of the
-    /// local server; the file dialogs are answered as a user would.
+    /// The database tool's buttons, clicked on its own window against a database of the tests' own
+    /// on the local server, made anew from the shipped POS schema and reached as the administrator;
+    /// the file dialogs are answered as a user would.
     /// </summary>
     public class ExecsqlTests : IDisposable
     {
-        private const string Root = "server=127.0.0.1;user id=root;password=PASSWORD_PLACEHOLDER;database=jalnoto;Allow Zero Datetime=true";
+        private const string Database = "postooltest";
+        private const string Root = "server=127.0.0.1;user id=root;password=PASSWORD_PLACEHOLDER;database=" + Database + ";Allow Zero Datetime=true";
         private readonly execsql tool = new execsql();
         private readonly string folder = Path.Combine(Path.GetTempPath(), "postool" + Guid.NewGuid().ToString("N"));
 
@@ -30,13 +32,16 @@ namespace postool.Tests
             // The file dialogs first open on the desktop folder, and stop on a message when it is missing.
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop));
             // The tables that UPdateDataBase adds and the order clean-up empties, as test data.
-            Execute("CREATE DATABASE IF NOT EXISTS jalnotolog; DELETE FROM zipmap; DELETE FROM employee; DELETE FROM orders; DELETE FROM customer;"
-                + "CREATE TABLE IF NOT EXISTS suborders (OrderID INT); CREATE TABLE IF NOT EXISTS cashierloginfo (logid INT);"
+            Execute("DROP DATABASE IF EXISTS " + Database + "; CREATE DATABASE " + Database + "; USE " + Database + ";"
+                + File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pos.sql"))
+                + "CREATE DATABASE IF NOT EXISTS jalnotolog; CREATE TABLE IF NOT EXISTS suborders (OrderID INT); CREATE TABLE IF NOT EXISTS cashierloginfo (logid INT);"
                 + "CREATE TABLE IF NOT EXISTS cashieropeninfo (OrderID INT); CREATE TABLE IF NOT EXISTS credittransinfomps (InvoiceID INT);"
                 + "CREATE TABLE IF NOT EXISTS splitinfor (orderID INT);"
                 + "INSERT INTO zipmap VALUES ('10001', 'New York', 5), ('10002', 'Albany', 6);"
                 + "INSERT INTO employee (staffID, Fname, password) VALUES (0, 'Boss', 'b0ss'), (1, 'Ann', 'x');"
-                + "INSERT INTO orders (OrderID, locked) VALUES (1, 1), (2, 1);");
+                + "INSERT INTO orders (OrderID, locked) VALUES (1, 1), (2, 1);", "mysql");
+            CNN.DBname = Database;
+            GlobalLib.connStr = Root;
             tool.Show();
             Field<TextBox>("textBox2").Text = "PASSWORD_PLACEHOLDER";
             Click("button6");
@@ -48,9 +53,9 @@ namespace postool.Tests
             Directory.Delete(folder, true);
         }
 
-        private static void Execute(string sql)
+        private static void Execute(string sql, string database = Database)
         {
-            using (var conn = new MySqlConnection(Root))
+            using (var conn = new MySqlConnection(Root.Replace(Database, database)))
             {
                 conn.Open();
                 new MySqlCommand(sql, conn).ExecuteNonQuery();
@@ -68,9 +73,14 @@ namespace postool.Tests
             return table;
         }
 
+        private static T Field<T>(execsql window, string name)
+        {
+            return (T)typeof(execsql).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(window);
+        }
+
         private T Field<T>(string name)
         {
-            return (T)typeof(execsql).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(tool);
+            return Field<T>(tool, name);
         }
 
         /// <summary>
@@ -133,8 +143,8 @@ namespace postool.Tests
             again.Show();
             using (var boxes = new MessageBoxes())
             {
-                ((TextBox)typeof(execsql).GetField("textBox2", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(again)).Text = "wrong";
-                ((Button)typeof(execsql).GetField("button6", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(again)).PerformClick();
+                Field<TextBox>(again, "textBox2").Text = "wrong";
+                Field<Button>(again, "button6").PerformClick();
                 Assert.Equal("Connect to MySQL: Failure.", boxes.Texts.Single());
             }
             again.Dispose();
@@ -236,36 +246,43 @@ namespace postool.Tests
             Assert.Equal("数据库还原完成！", Click("btRestoredb", Choose(backup), DialogResult.Yes).Last());
             Assert.Equal(2, Query("select * from zipmap").Rows.Count);
 
+            string none = Path.Combine(folder, "none.sql");
+            Assert.Equal("请先选择要导出的表。", Click("btOutTables", Choose(none)).Single());
+            Assert.False(File.Exists(none));
+
             Field<CheckBox>("chMultSele").Checked = true;
             var tables = Field<ListBox>("listBox1");
             tables.SelectedItems.Add("zipmap");
             tables.SelectedItems.Add("employee");
             foreach (var export in new[] { "btOutTables", "btOutPhone", "btOutMenu" })
-            {
-                string file = Path.Combine(folder, export + ".sql");
-                Click(export, Choose(file));
-                Assert.Contains("USE `jalnoto`;", File.ReadAllText(file));
-            }
+                Click(export, Choose(Path.Combine(folder, export + ".sql")));
             Assert.Contains("CREATE TABLE `employee`", File.ReadAllText(Path.Combine(folder, "btOutTables.sql")));
             Assert.Contains("CREATE TABLE `customernotes`", File.ReadAllText(Path.Combine(folder, "btOutPhone.sql")));
             Assert.Contains("CREATE TABLE `submenu`", File.ReadAllText(Path.Combine(folder, "btOutMenu.sql")));
         }
 
         [Fact]
-        public void UserPrivilegesAreSetOnceAndDropped()
+        public void UserPrivilegesAreDroppedAndSetOnceForTheToolsOwnLogin()
         {
-            try
+            // The accounts are made for the database the tool works on, here jalnoto, as the setup
+            // makes them; the tool then logs in with its own connection and lists its tables.
+            CNN.DBname = "jalnoto";
+            Assert.Equal("两用户已删除。", Click("btDelUser").Last());
+            Assert.Equal(0, Query("select * from mysql.user where user in ('jalnoto', 'jalnotolog')").Rows.Count);
+            Assert.Equal(new[] { "用户名:  jalnoto 创建完成，并已设置权限 。", "用户名:  jalnotolog 创建完成，并已设置权限 。" }, Click("btuser"));
+            Assert.Equal(new[] { "用户名:  jalnoto 已存在并已设置权限。", "用户名:  jalnotolog 已存在并已设置权限。" }, Click("btuser"));
+
+            GlobalLib.builtconstr("", ref GlobalLib.connStr);
+            var again = new execsql();
+            again.Show();
+            using (var boxes = new MessageBoxes())
             {
-                Assert.Equal("两用户已删除。", Click("btDelUser").Last());
-                Assert.Equal(0, Query("select * from mysql.user where user in ('jalnoto', 'jalnotolog')").Rows.Count);
-                Assert.Equal(new[] { "用户名:  jalnoto 创建完成，并已设置权限 。", "用户名:  jalnotolog 创建完成，并已设置权限 。" }, Click("btuser"));
-                Assert.Equal(new[] { "用户名:  jalnoto 已存在并已设置权限。", "用户名:  jalnotolog 已存在并已设置权限。" }, Click("btuser"));
+                Field<TextBox>(again, "textBox2").Text = "PASSWORD_PLACEHOLDER";
+                Field<Button>(again, "button6").PerformClick();
+                Assert.Empty(boxes.Texts);
             }
-            finally
-            {
-                // The account the other tools log in with, as the setup makes it.
-                Execute("CREATE USER IF NOT EXISTS jalnoto; GRANT ALL ON jalnoto.* TO jalnoto; ALTER USER jalnoto IDENTIFIED VIA mysql_native_password USING PASSWORD('YOUR_DB_PASSWORD') OR mysql_native_password USING PASSWORD('PASSWORD_PLACEHOLDER')");
-            }
+            Assert.Contains("zipmap", Field<ListBox>(again, "listBox1").Items.Cast<string>());
+            again.Dispose();
         }
 
         [Fact]
@@ -279,10 +296,20 @@ namespace postool.Tests
                 + "Cy,4 Ash St,Springfield,IL,62701,217-555-0103\n"
                 + "Back\\Slash,2 Elm St,Springfield,IL,62702,217-555-0101\n");
             File.WriteAllText(Path.Combine(csv, "b.csv"), "name,street,city,state,zip,phone\nAnn,3 Oak St,Urbana,IL,61801,217-555-0102\n");
-            var texts = Click("btReadPhoneNum", Choose(csv));
-            Assert.Equal("完成.共导入 2 个文件,共 4个记录。", texts.Last());
-            var rows = Query("select Name, Street, phone1 from customer order by CustomerID").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1] + "|" + r[2]);
-            Assert.Equal(new[] { "O Brien|1 Main St|2175550100", "Cy|4 Ash St|2175550103", "Back\\Slash|2 Elm St|2175550101", "Ann|3 Oak St|2175550102" }, rows);
+            // The import's SQL selects the jalnoto database itself: its customer table is kept
+            // aside and put back as it was.
+            Execute("CREATE TABLE saved LIKE jalnoto.customer; INSERT INTO saved SELECT * FROM jalnoto.customer");
+            try
+            {
+                var texts = Click("btReadPhoneNum", Choose(csv));
+                Assert.Equal("完成.共导入 2 个文件,共 4个记录。", texts.Last());
+                var rows = Query("select Name, Street, phone1 from jalnoto.customer order by CustomerID").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1] + "|" + r[2]);
+                Assert.Equal(new[] { "O Brien|1 Main St|2175550100", "Cy|4 Ash St|2175550103", "Back\\Slash|2 Elm St|2175550101", "Ann|3 Oak St|2175550102" }, rows);
+            }
+            finally
+            {
+                Execute("DROP TABLE jalnoto.customer; CREATE TABLE jalnoto.customer LIKE saved; INSERT INTO jalnoto.customer SELECT * FROM saved");
+            }
         }
 
         [Fact]

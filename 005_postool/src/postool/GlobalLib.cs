@@ -17,7 +17,7 @@ namespace postool
     public sealed class GlobalLib
     {
         // connection string for custom program
-        public static String connStr = "server=127.0.0.1;user id=jalnoto; password=YOUR_DB_PASSWORD; database=jalnoto; pooling=false;Allow Zero Datetime=true";
+        public static String connStr = "server=127.0.0.1;user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=jalnoto; pooling=false;Allow Zero Datetime=true";
         
         // tool functions
         public static string GetPath(string Filename)
@@ -48,16 +48,16 @@ namespace postool
                 // An empty CNN.DBname falls back to the jalnoto database; otherwise the named
                 // database is used on the same server.
                 if (CNN.DBname == "")
-                    connStr = "server=127.0.0.1;user id=jalnoto; password=YOUR_DB_PASSWORD; database=jalnoto; pooling=false";
+                    connStr = "server=127.0.0.1;user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=jalnoto; pooling=false";
                 else
-                    connStr = "server=127.0.0.1;user id=jalnoto; password=YOUR_DB_PASSWORD; database=" + CNN.DBname + "; pooling=false";
+                    connStr = "server=127.0.0.1;user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=" + CNN.DBname + "; pooling=false";
             }
             else
             {
                 if (CNN.DBname == "")
-                    connStr = "server=" + DBdir + ";user id=jalnoto; password=YOUR_DB_PASSWORD; database=jalnoto; pooling=false";
+                    connStr = "server=" + DBdir + ";user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=jalnoto; pooling=false";
                 else
-                    connStr = "server=" + DBdir + ";user id=jalnoto; password=YOUR_DB_PASSWORD; database=" + CNN.DBname + "; pooling=false";
+                    connStr = "server=" + DBdir + ";user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=" + CNN.DBname + "; pooling=false";
             }
             // Appended in every branch so zero dates read back instead of failing, matching the
             // default connStr field.

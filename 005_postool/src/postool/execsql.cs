@@ -884,6 +884,7 @@ namespace postool
             if (this.listBox1.SelectedItems.Count == 0)
             {
                 MessageBox.Show("请先选择要导出的表。");
+                return;
             }
 
             string mytables = " ";
