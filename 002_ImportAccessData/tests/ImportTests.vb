@@ -74,6 +74,16 @@ Public Class ImportTests
         ChooseDatabase("source.mdb")
         Assert.Equal({" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Data exported successfully!"}, Import())
 
+        Dim source As IDbConnection = Nothing
+        InitDB(source, "Driver={Microsoft Access Driver (*.mdb)};DBQ=" & folder & "/source.mdb;")
+        For Each table As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "source.sql")), "CREATE TABLE ""(\w+)""")
+            Dim rows As DataTable = Nothing
+            TableFill(source, "select * from " & table.Groups(1).Value, rows)
+            Assert.NotEqual(0, rows.Rows.Count)
+            Assert.Equal(table.Groups(1).Value & " " & rows.Rows.Count, table.Groups(1).Value & " " & db.Query("select * from " & table.Groups(1).Value).Rows.Count)
+        Next
+        source.Close()
+
         Dim boss As DataRow = db.Query("select * from employee where staffID = 0").Rows(0)
         Assert.Equal("a\b'c", boss("comments"))
         Assert.Equal("", boss("Lname"))
@@ -85,7 +95,6 @@ Public Class ImportTests
         Dim combo As DataRow = db.Query("select * from comboinfo").Rows(0)
         Assert.Equal({"1", "M'1", "0"}, {CStr(combo("ID")), CStr(combo("MenuID")), CStr(combo("SectionId"))})
         Assert.Equal("12 Back\Slash St", db.Query("select Street from customer where CustomerID = 1").Rows(0)(0))
-        Assert.Equal(305, db.Query("select * from customer").Rows.Count)
         Assert.Equal("Hot \ fresh", db.Query("select ItemDesc from submenu").Rows(0)(0))
     End Sub
 
