@@ -99,6 +99,13 @@ namespace Printtool.Tests
             DataSet set = null;
             GlobalLib.SetFill(conn, "select * from zipmap; select * from description", ref set);
             Assert.Equal(2, set.Tables.Count);
+
+            // A NULL first column ends the read, and the reader is closed for the next command.
+            Assert.ThrowsAny<Exception>(() => GlobalLib.GetStructionInfo(conn, "select cityname from zipmap order by zipcode", columns));
+            Assert.Equal(new object[] { "New York" }, columns.ToArray());
+            int count = 0;
+            GlobalLib.readfill(conn, ref count, "select count(*) from zipmap");
+            Assert.Equal(2, count);
         }
 
         [Fact]

@@ -264,12 +264,12 @@ namespace Printtool
             mylist.Clear();
             MySqlConnection myconn = (MySqlConnection)conn;
             MySqlCommand mycmd = new MySqlCommand(cmd, myconn);
+            MySqlDataReader myReader = null;
             try
             {
-                MySqlDataReader myReader = mycmd.ExecuteReader();
+                myReader = mycmd.ExecuteReader();
                 while (myReader.Read())
                     mylist.Add(myReader.GetString(0));
-                if (myReader != null) myReader.Close();
             }
             catch (MySqlException e)
             {
@@ -277,6 +277,7 @@ namespace Printtool
             }
             finally
             {
+                if (myReader != null) myReader.Close();
             }
         }
 
