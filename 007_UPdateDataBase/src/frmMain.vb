@@ -42,15 +42,15 @@ Partial Public Class frmMain
                     Dim cmd As Object
                     Dim dt As DataTable
 
-                    cmd = "show columns from coupon"
+                    cmd = "select column_name from information_schema.columns where table_schema = database() and table_name = 'coupon'"
 
                     dt = New DataTable
                     GetStructionInfo(conn, cmd, dt)
 
-                    ' An empty result also counts as fewer than 7 columns, so the drop is issued
-                    ' even when no coupon table exists. The coupon definition in AssignValue has
-                    ' 15 columns, so a table built by this tool is never dropped on a later run.
-                    If dt.Rows.Count < 7 Then
+                    ' An empty result means no coupon table, which CreateNewTable makes. The coupon
+                    ' definition in AssignValue has 15 columns, so a table built by this tool is
+                    ' never dropped on a later run.
+                    If dt.Rows.Count > 0 And dt.Rows.Count < 7 Then
                         cmd = "drop table coupon;"
 
                         UpdateMySqlDB(conn, cmd)
@@ -266,11 +266,11 @@ Partial Public Class frmMain
         Dim drco() As DataRow
         Dim dt As DataTable
 
-        sqlstr = "show columns from special"
+        sqlstr = "show columns from submenu where Type <> 'double'"
         GetStructionInfo(conn, sqlstr, dt)
-        drco = dt.Select("name='ShowSeq'")
+        drco = dt.Select("name in ('Price2', 'orgPrice1', 'orgPrice2')")
 
-        If drco.Length = 0 Then
+        If drco.Length > 0 Then
             sqlawr = "ALTER TABLE `submenu` MODIFY COLUMN `Price2` DOUBLE, MODIFY COLUMN `orgPrice1` DOUBLE NOT NULL DEFAULT 0.00, MODIFY COLUMN `orgPrice2` DOUBLE NOT NULL DEFAULT 0.00;"
 
             UpdateMySqlDB(conn, sqlawr)
@@ -625,9 +625,12 @@ Partial Public Class frmMain
             UpdateMySqlDB(conn, sqlawr)
         End If
 
+        ' Before UpdateAdjustPrice adds AdjustPriceWalkin after taxrate3, these go after taxrate3, so
+        ' they end up after AdjustPriceWalkin either way.
+        Dim after As String = If(dt.Select("name='AdjustPriceWalkin'").Length = 0, "taxrate3", "AdjustPriceWalkin")
         Dim drco4() As DataRow = dt.Select("name='todaysIDPrinter'")
         If drco4.Length = 0 Then
-            sqlawr = "ALTER TABLE description ADD COLUMN todaysIDPrinter INT(10) default 0 AFTER AdjustPriceWalkin;"
+            sqlawr = "ALTER TABLE description ADD COLUMN todaysIDPrinter INT(10) default 0 AFTER " & after & ";"
             UpdateMySqlDB(conn, sqlawr)
         End If
 
@@ -635,7 +638,7 @@ Partial Public Class frmMain
         If drco5.Length = 0 Then
             ' This is added after todaysIDPrinter, but it uses the same AFTER target. The
             ' resulting column order is AdjustPriceWalkin, todaysIDPrint, todaysIDPrinter.
-            sqlawr = "ALTER TABLE description ADD COLUMN todaysIDPrint BOOLEAN NOT NULL DEFAULT false AFTER AdjustPriceWalkin;"
+            sqlawr = "ALTER TABLE description ADD COLUMN todaysIDPrint BOOLEAN NOT NULL DEFAULT false AFTER " & after & ";"
             UpdateMySqlDB(conn, sqlawr)
         End If
 

@@ -83,6 +83,16 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
+    Public Sub UpgradeFromAnOlderSchemaRunsEveryStep()
+        db.Execute("DROP TABLE coupon; ALTER TABLE description DROP COLUMN AdjustPriceWalkin; ALTER TABLE submenu MODIFY Price2 DECIMAL(10,2)")
+        Assert.Equal({" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Data exported successfully!"}, Upgrade())
+        Assert.Equal(15, Columns("coupon").Length)
+        Assert.Equal({"taxrate3", "adjustPrice", "adjustAmount", "AdjustPriceWalkin", "todaysIDPrint", "todaysIDPrinter"}, Columns("description").Skip(17))
+        Assert.Equal("double", CStr(db.Query("show columns from submenu like 'Price2'").Rows(0)("Type")))
+        Assert.Equal(10, db.Query("select * from buffetconfig").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub GetDateStrWritesUnpaddedFieldsInQuotes()
         Assert.Equal("'2024-3-5 9:7:3'", GetDateStr(New Date(2024, 3, 5, 9, 7, 3, 250)))
     End Sub
