@@ -36,7 +36,7 @@ Module GlobalLib
     Public Function InitDB(ByRef conn As IDbConnection, ByVal connString As String) As Boolean
         conn = New OdbcConnection
 
-        If (connString Is String.Empty) Then
+        If String.IsNullOrEmpty(connString) Then
             connString = DefaultConnStr
         End If
         conn.ConnectionString = connString

@@ -60,9 +60,11 @@ Public Class frmMain
 
         ' A False result shows the failure message and skips every import.
         If GlobalLib.InitMysqlDB(MySqlconn, MySqlConStr) Then
-            ' Nothing on the server is deleted until the user confirms. Cancel leaves the server
-            ' tables unchanged.
-            If MessageBox.Show(" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Export to Database", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
+            ' Nothing on the server is deleted until a source is open and the user confirms.
+            ' Cancel leaves the server tables unchanged.
+            If conn Is Nothing OrElse conn.State <> ConnectionState.Open Then
+                MsgBox("Access DB connection failed , Please Confirm password is connrect")
+            ElseIf MessageBox.Show(" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Export to Database", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
                 ' Each call empties one server table and refills it before the next call starts,
                 ' so this list fixes the order in which tables are rewritten. Nothing here groups
                 ' the calls into one transaction. If one call throws, the tables before it already
@@ -110,8 +112,8 @@ Public Class frmMain
         End If
 
         ' Both closes run on every path through the handler, including Cancel at the prompt and a
-        ' failed connection test.
-        conn.Close()
+        ' failed connection test; conn is unset until a source is chosen.
+        If conn IsNot Nothing Then conn.Close()
         MySqlconn.Close()
 
     End Sub
@@ -335,8 +337,9 @@ Public Class frmMain
                 If aRow("minamount") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    ' Amounts go through CDbl so fractions are kept. NULL becomes 0.00.
-                    sql += CStr(CDbl(aRow("minamount"))) & ","
+                    ' Amounts go through CDbl so fractions are kept, and Str writes them with a point
+                    ' whatever the locale. NULL becomes 0.00.
+                    sql += Str(CDbl(aRow("minamount"))) & ","
                 End If
 
                 If aRow("type") Is DBNull.Value Then
@@ -348,7 +351,7 @@ Public Class frmMain
                 If aRow("disvalue") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("disvalue"))) & ","
+                    sql += Str(CDbl(aRow("disvalue"))) & ","
                 End If
 
                 If aRow("cdcrption") Is DBNull.Value Then
@@ -476,13 +479,13 @@ Public Class frmMain
                 If aRow("taxrate") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("taxrate"))) & ","
+                    sql += Str(CDbl(aRow("taxrate"))) & ","
                 End If
 
                 If aRow("tiprate") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("tiprate"))) & ","
+                    sql += Str(CDbl(aRow("tiprate"))) & ","
                 End If
 
                 If aRow("bagprinter") Is DBNull.Value Then
@@ -502,7 +505,7 @@ Public Class frmMain
                 If aRow("DminForcharge") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("DminForcharge"))) & ","
+                    sql += Str(CDbl(aRow("DminForcharge"))) & ","
                 End If
 
                 ' A NULL DBversion stays SQL null. A present value goes through GetDateStr like
@@ -858,7 +861,7 @@ Public Class frmMain
                 If aRow("wage") Is DBNull.Value Then
                     sql += "0,"
                 Else
-                    sql += CStr(CDbl(aRow("wage"))) & ","
+                    sql += Str(CDbl(aRow("wage"))) & ","
                 End If
 
                 If aRow("lastactionid") Is DBNull.Value Then
@@ -927,7 +930,7 @@ Public Class frmMain
                 If aRow("DeliverySum") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("DeliverySum"))) & ","
+                    sql += Str(CDbl(aRow("DeliverySum"))) & ","
                 End If
 
                 If aRow("DeliveryItems") Is DBNull.Value Then
@@ -939,7 +942,7 @@ Public Class frmMain
                 If aRow("DineInSum") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("DineInSum"))) & ","
+                    sql += Str(CDbl(aRow("DineInSum"))) & ","
                 End If
 
                 If aRow("DineInItems") Is DBNull.Value Then
@@ -951,7 +954,7 @@ Public Class frmMain
                 If aRow("WaitSum") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("WaitSum"))) & ","
+                    sql += Str(CDbl(aRow("WaitSum"))) & ","
                 End If
 
                 If aRow("WaitItems") Is DBNull.Value Then
@@ -962,7 +965,7 @@ Public Class frmMain
                 If aRow("PickUpSum") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("PickUpSum"))) & ","
+                    sql += Str(CDbl(aRow("PickUpSum"))) & ","
                 End If
 
                 If aRow("PickUpItem") Is DBNull.Value Then
@@ -1029,13 +1032,13 @@ Public Class frmMain
                 If aRow("Amount") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("Amount"))) & ","
+                    sql += Str(CDbl(aRow("Amount"))) & ","
                 End If
 
                 If aRow("Tip") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("Tip"))) & ","
+                    sql += Str(CDbl(aRow("Tip"))) & ","
                 End If
 
                 If aRow("CashierID") Is DBNull.Value Then
@@ -1368,13 +1371,13 @@ Public Class frmMain
                 If aRow("Fee") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("Fee"))) & ","
+                    sql += Str(CDbl(aRow("Fee"))) & ","
                 End If
 
                 If aRow("dishprice") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("dishprice"))) & ","
+                    sql += Str(CDbl(aRow("dishprice"))) & ","
                 End If
                 If aRow("finished") Is DBNull.Value Then
                     sql += "'0',"
@@ -1573,19 +1576,19 @@ Public Class frmMain
                 If aRow("Subtotal") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += "" & CStr(CDbl(aRow("Subtotal"))) & ","
+                    sql += "" & Str(CDbl(aRow("Subtotal"))) & ","
                 End If
 
                 If aRow("Tax") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("Tax"))) & ","
+                    sql += Str(CDbl(aRow("Tax"))) & ","
                 End If
 
                 If aRow("dcharge") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("dcharge"))) & ","
+                    sql += Str(CDbl(aRow("dcharge"))) & ","
                 End If
 
                 ' taxable defaults to '1' when NULL, the same as in orderdetails.
@@ -1617,13 +1620,13 @@ Public Class frmMain
                 If aRow("paidamount") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += "" & CStr(CDbl(aRow("paidamount"))) & ","
+                    sql += "" & Str(CDbl(aRow("paidamount"))) & ","
                 End If
 
                 If aRow("discount") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += "" & CStr(CDbl(aRow("discount"))) & ","
+                    sql += "" & Str(CDbl(aRow("discount"))) & ","
                 End If
 
                 If aRow("locked") Is DBNull.Value Then
@@ -2266,36 +2269,36 @@ Public Class frmMain
                 If aRow("p1") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p1"))) & ","
+                    sql += Str(CDbl(aRow("p1"))) & ","
                 End If
 
                 If aRow("p2") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p2"))) & ","
+                    sql += Str(CDbl(aRow("p2"))) & ","
                 End If
                 If aRow("p3") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p3"))) & ","
+                    sql += Str(CDbl(aRow("p3"))) & ","
                 End If
 
                 If aRow("p4") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p4"))) & ","
+                    sql += Str(CDbl(aRow("p4"))) & ","
                 End If
 
                 If aRow("p5") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p5"))) & ","
+                    sql += Str(CDbl(aRow("p5"))) & ","
                 End If
 
                 If aRow("p6") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p6"))) & ","
+                    sql += Str(CDbl(aRow("p6"))) & ","
                 End If
 
                 If aRow("NotPrintTo") Is DBNull.Value Then
@@ -2315,32 +2318,32 @@ Public Class frmMain
                 If aRow("p11") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p11"))) & ","
+                    sql += Str(CDbl(aRow("p11"))) & ","
                 End If
                 If aRow("p12") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p12"))) & ","
+                    sql += Str(CDbl(aRow("p12"))) & ","
                 End If
                 If aRow("p13") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p13"))) & ","
+                    sql += Str(CDbl(aRow("p13"))) & ","
                 End If
                 If aRow("p14") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p14"))) & ","
+                    sql += Str(CDbl(aRow("p14"))) & ","
                 End If
                 If aRow("p15") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p15"))) & ","
+                    sql += Str(CDbl(aRow("p15"))) & ","
                 End If
                 If aRow("p16") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("p16"))) & ","
+                    sql += Str(CDbl(aRow("p16"))) & ","
                 End If
                 sql = sql.Substring(0, sql.Length - 1) & "),"
                 counter = counter + 1
@@ -2417,7 +2420,7 @@ Public Class frmMain
                 If aRow("subfee") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("subfee"))) & ","
+                    sql += Str(CDbl(aRow("subfee"))) & ","
                 End If
 
                 If aRow("item") Is DBNull.Value Then
@@ -2503,7 +2506,7 @@ Public Class frmMain
                 If aRow("Price") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("Price"))) & ","
+                    sql += Str(CDbl(aRow("Price"))) & ","
                 End If
 
                 sql = sql.Substring(0, sql.Length - 1) & "),"
@@ -2581,7 +2584,7 @@ Public Class frmMain
                 If aRow("Price1") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("Price1"))) & ","
+                    sql += Str(CDbl(aRow("Price1"))) & ","
                 End If
 
                 If aRow("menucatagoryID") Is DBNull.Value Then
@@ -2593,7 +2596,7 @@ Public Class frmMain
                 If aRow("Price2") Is DBNull.Value Then
                     sql += "0.00,"
                 Else
-                    sql += CStr(CDbl(aRow("Price2"))) & ","
+                    sql += Str(CDbl(aRow("Price2"))) & ","
                 End If
 
                 If aRow("spcat") Is DBNull.Value Then

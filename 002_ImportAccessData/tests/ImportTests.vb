@@ -72,7 +72,15 @@ Public Class ImportTests
     <Fact>
     Public Sub ImportRefillsEveryTableFromTheSource()
         ChooseDatabase("source.mdb")
-        Assert.Equal({" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Data exported successfully!"}, Import())
+        ' A locale with a decimal comma, as on many of the machines the tool runs on.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal({" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Data exported successfully!"}, Import())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal(2.5, CDbl(db.Query("select disvalue from coupon").Rows(0)(0)))
 
         Dim source As IDbConnection = Nothing
         InitDB(source, "Driver={Microsoft Access Driver (*.mdb)};DBQ=" & folder & "/source.mdb;")
@@ -99,7 +107,8 @@ Public Class ImportTests
     End Sub
 
     <Fact>
-    Public Sub WrongPasswordAndCancelChangeNothing()
+    Public Sub NoSourceWrongPasswordAndCancelChangeNothing()
+        Assert.Equal({"Access DB connection failed , Please Confirm password is connrect"}, Import())
         ChooseDatabase("source.mdb")
         form.txtpassword.Text = "wrong"
         Dim texts As List(Of String) = Import()
