@@ -188,7 +188,7 @@ Public Class EmployeeCard
         GlobalLib.InitDB(conn)
         Me.lastActionTime = Now
         myid = EmployeeCardLib.InsertNewLog(conn, Me.cardID, Me.lastActionTime)
-        If myid <> -1 Then 'After insert of new log, if successful returns a row id
+        If myid > 0 Then 'After insert of new log, if successful returns a row id; 0 when it failed
             Me.lastActionID = myid
             Me.isCheckedin = True
             'Update info to card table

@@ -56,6 +56,7 @@ Module GlobalLib
             sqlCmd.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("employeecard table does not exist. Please check database version.")
+            conn.Close()
             Return False
         End Try
 
@@ -66,6 +67,7 @@ Module GlobalLib
             UpdateDB(conn, cmd)
         Catch ex As Exception
             MessageBox.Show("employeelog table does not exist. Please check database version.")
+            conn.Close()
             Return False
         End Try
         conn.Close()

@@ -30,6 +30,7 @@ Public Class frmAdmin
 
     Private Sub cbEmployees_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbEmployees.SelectedIndexChanged
         lbMessage.Text = String.Empty
+        If cbEmployees.SelectedItem Is Nothing Then Exit Sub
         tbEditCardID.Text = CType(cbEmployees.SelectedItem, Employee).GetCardID()
         ' Setting SelectedValue picks the entry with that staffID, so the edit box starts on the
         ' card's current owner.
@@ -256,9 +257,11 @@ Public Class frmAdmin
                 Else
                     AllEmployeeId = CType(cbAllEditEmployeeList.SelectedValue, Integer)
                     Dim rows As DataRow() = cardTable.Select("staffID = " & AllEmployeeId)
+                    Dim ro As DataRow = CheckCardId(tbEditCardID.Text)
 
-                    ' Card not in the card table.
-                    If (rows Is Nothing) Or (rows.Length = 0) Or (AllEmployeeId = EmployeeId) Then
+                    If Not ro Is Nothing AndAlso Not ro Is cards(0) Then   'Card ID is another employee's
+                        lbMessage.Text = "Card is already registered"
+                    ElseIf (rows Is Nothing) Or (rows.Length = 0) Or (AllEmployeeId = EmployeeId) Then   ' Card not in the card table.
                         cards(0)("cardID") = tbEditCardID.Text
                         cards(0)("staffID") = AllEmployeeId
                         cards(0)("wage") = CDbl(tbWage.Text)

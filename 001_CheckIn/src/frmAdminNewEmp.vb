@@ -47,10 +47,11 @@ Public Class frmAdminNewEmp
         Dim male As Boolean = rdmale.Checked
         InitDB(db)
 
-        ' Quotes in names and phone are doubled. CStr(male) writes True or False as Gender.
+        ' Quotes in names, password and phone are doubled; no password is stored as NULL, so any
+        ' number of employees can be without one. CStr(male) writes True or False as Gender.
         Dim cmdText As String = _
-        "insert into employee (lname,fname,phone,role,comments, Gender) values ('" & _
-        lname.Replace("'", "''") & "','" & fname.Replace("'", "''") & "','" & phone.Replace("'", "''") & "'," & role & ",''," + CStr(male) + ")"
+        "insert into employee (lname,fname,password,phone,role,comments, Gender) values ('" & _
+        lname.Replace("'", "''") & "','" & fname.Replace("'", "''") & "'," & If(pwd = "", "NULL", "'" & pwd.Replace("'", "''") & "'") & ",'" & phone.Replace("'", "''") & "'," & role & ",''," + CStr(male) + ")"
 
         Dim i As Integer = UpdateDBScalar(db, cmdText)
         db.Close()

@@ -9,6 +9,10 @@ Public Class frmAdminReport
     Public selIndex As Integer = -1
 
     Private logDrs() As DataRow
+    ''' <summary>
+    ''' The list box line that the next printed page starts with.
+    ''' </summary>
+    Private printLine As Integer
 
 #Region " Windows Form Designer generated code "
 
@@ -52,7 +56,7 @@ Public Class frmAdminReport
             logDrs = EmployeeCardLib.LoadLogsByCardId(EmployeeLib.GetCardByID(cbEmployees.SelectedValue))
         End If
 
-        DisplayLogList(logDrs, CType(cbEmployees.SelectedValue, Integer))
+        DisplayLogList(logDrs, If(selIndex = -1, -1, CType(cbEmployees.SelectedValue, Integer)))
 
     End Sub
 
@@ -218,6 +222,7 @@ Public Class frmAdminReport
     End Sub
 
     Private Sub cbEmployees_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbEmployees.SelectedIndexChanged
+        selIndex = cbEmployees.SelectedIndex
         logDrs = EmployeeCardLib.LoadLogsByCardId(EmployeeLib.GetCardByID(cbEmployees.SelectedValue))
         DisplayLogList(logDrs, CType(cbEmployees.SelectedValue, Integer))
     End Sub
@@ -234,13 +239,13 @@ Public Class frmAdminReport
             dtStartDate = newDateStart
             dtEndDate = newDateEnd
 
-            selIndex = Me.cbEmployees.SelectedIndex
+            ' selIndex stays -1 after Select All Employees until an employee is picked again.
             If selIndex = -1 Then
                 logDrs = EmployeeCardLib.LoadAllLogs()
             Else
                 logDrs = EmployeeCardLib.LoadLogsByCardId(EmployeeLib.GetCardByID(cbEmployees.SelectedValue))
             End If
-            DisplayLogList(logDrs, CType(cbEmployees.SelectedValue, Integer))
+            DisplayLogList(logDrs, If(selIndex = -1, -1, CType(cbEmployees.SelectedValue, Integer)))
         Else
             MessageBox.Show("From date must be before To date.")
         End If
@@ -260,11 +265,13 @@ Public Class frmAdminReport
         ' A new PrintDocument is made on each click, and this handler is attached to it before
         ' printing starts.
         AddHandler printDoc.PrintPage, AddressOf Me.Print_PrintReport
+        printLine = 0
         printDoc.Print()
     End Sub
 
     ''' <summary>
-    ''' This prints the list box lines in order, so the printout matches what is on screen.
+    ''' This prints the list box lines in order, so the printout matches what is on screen; lines
+    ''' that pass the bottom margin go on the next page.
     ''' </summary>
     Protected Sub Print_PrintReport(ByVal sender As Object, _
       ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
@@ -278,9 +285,15 @@ Public Class frmAdminReport
         Dim ypos As Single = 0
         Dim xpos As Single = 0
 
-        For i = 0 To Me.lbMessageBox.Items.Count - 1
+        For i = printLine To Me.lbMessageBox.Items.Count - 1
+            If ypos + fnt.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
+                printLine = i
+                e.HasMorePages = True
+                Exit For
+            End If
             writeline2e(e.Graphics, CStr(Me.lbMessageBox.Items(i)), fnt, 1, xpos, ypos)
         Next i
+        fnt.Dispose()
 
     End Sub
 

@@ -171,7 +171,7 @@ Public Class frmCheckIn
     ''' Every 700 ms tick pulls focus back to txbEntry so swipes land there and not in a button.
     ''' </summary>
     Private Sub TimerSwipe_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerSwipe.Tick
-        If Me.ActiveControl.Name.Equals(txbEntry.Text) Then
+        If Me.ActiveControl Is txbEntry Then
         Else
             txbEntry.Focus()
         End If

@@ -184,7 +184,6 @@ Public Class frmlogin
     Public Function getlogin() As Integer
         Dim staff As DataRow()
         Dim password As String
-login:
         password = txtpw.Text
         If password = String.Empty Then
             Return (-1)
@@ -194,7 +193,7 @@ login:
                 lblMessageForPassword.Text = "Invalid Password!"
                 txtpw.Focus()
                 txtpw.SelectAll()
-                GoTo login
+                Return (-1)
             Else
                 Dim loginID As Integer = staff(0)("staffID")
                 Return (loginID)
@@ -214,6 +213,7 @@ login:
         getx.ShowDialog()
 
         password = getx.password
+        getx.Dispose()
         If password = String.Empty Then
             Return (-1)
         Else

@@ -58,6 +58,7 @@ Module LoginLib
         Dim role As Integer = -1
         WaiterID = login.WaiterID
         role = login.role
+        login.Dispose()
         If role = 0 Then
             'Give admin access
             isLogin = True

@@ -63,6 +63,9 @@ Public Class AdminTests
         Assert.Equal("Password cannot be empty!", login.lblMessageForPassword.Text)
         Press(login, "9", "9", "Enter")
         Assert.Equal("Invalid Password!", login.lblMessageForPassword.Text)
+        Dim check As Task(Of Integer) = Task.Run(Function() login.getlogin())
+        Assert.True(check.Wait(5000))
+        Assert.Equal(-1, check.Result)
         Press(login, "Clear", "1", "2", "3", "4", "Enter")
         Assert.Equal({0, 0}, {login.role, login.WaiterID})
 
@@ -135,6 +138,13 @@ Public Class AdminTests
         Assert.Equal("Account updated successfully!", admin.lbMessage.Text)
         Dim card As DataRow = Query("select * from EmployeeCard").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"3003", "5", "20"}, {CStr(card("cardID")), CStr(card("staffID")), CStr(card("wage"))})
+
+        Execute("insert into EmployeeCard values ('1001', 0, NULL, 12.5, 0)")
+        LoadTables()
+        admin.tbEditCardID.Text = "1001"
+        admin.btnUpdate.PerformClick()
+        Assert.Equal("Card is already registered", admin.lbMessage.Text)
+        Assert.Equal(2, Query("select * from EmployeeCard where cardID = '1001' and staffID = 0 or cardID = '3003' and staffID = 5").Rows.Count)
     End Sub
 
     <Fact>
@@ -184,10 +194,16 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub ReportCountsAVisitStartingAtTheRangeStart()
+    Public Sub ReportCountsAVisitStartingAtTheRangeStartInAnyLocale()
         Execute("insert into EmployeeLog (cardID, intime, outtime) values ('1001', '2026-01-01 00:00:00.000', '2026-01-01 01:00:00.000')")
         LoadTables()
-        Assert.Contains("TOTAL HOURS: 1 Hrs 0 Mins 0 Secs", OpenReport().lbMessageBox.Items.Cast(Of String).Select(Function(l) l.TrimEnd()))
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Contains("TOTAL HOURS: 1 Hrs 0 Mins 0 Secs", OpenReport().lbMessageBox.Items.Cast(Of String).Select(Function(l) l.TrimEnd()))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
@@ -202,16 +218,26 @@ Public Class AdminTests
         Assert.Equal({"TOTAL HOURS: 4 Hrs 11 Mins 10 Secs", "TOTAL HOURS: 1 Hrs 0 Mins 0 Secs"}, lines.Where(Function(l) l.StartsWith("TOTAL HOURS")))
         Assert.Equal({"TOTAL PAY: $52.33", "TOTAL PAY: $10.00"}, lines.Where(Function(l) l.StartsWith("TOTAL PAY")))
 
+        report.dtpFrom.Value = #1/6/2026#
+        report.btnRefresh.PerformClick()
+        Assert.Equal({"TOTAL HOURS: 2 Hrs 40 Mins 30 Secs", "TOTAL HOURS: 0 Hrs 0 Mins 0 Secs"}, report.lbMessageBox.Items.Cast(Of String).Select(Function(l) l.TrimEnd()).Where(Function(l) l.StartsWith("TOTAL HOURS")))
+
         report.dtpFrom.Value = #2/1/2026#
         Using boxes As New MessageBoxes()
             report.btnRefresh.PerformClick()
             Assert.Equal("From date must be before To date.", boxes.Texts.Single())
         End Using
-        Assert.Equal(#1/1/2026#, dtStartDate)
+        Assert.Equal(#1/6/2026#, dtStartDate)
+
+        Execute("delete from EmployeeCard")
+        LoadTables()
+        Assert.Empty(OpenReport().lbMessageBox.Items)
     End Sub
 
     <Fact>
-    Public Sub PrintReportWritesThePdf()
+    Public Sub PrintReportWritesThePdfOnAsManyPagesAsItNeeds()
+        Execute("with recursive n(i) as (select 1 union all select i + 1 from n where i < 40) insert into EmployeeLog (cardID, intime, outtime) select '1001', '2026-01-05 09:00:00.000', '2026-01-05 10:00:00.000' from n")
+        LoadTables()
         Dim pdfDir As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Dim before As Integer = If(IO.Directory.Exists(pdfDir), IO.Directory.GetFiles(pdfDir).Length, 0)
         Dim report As frmAdminReport = OpenReport()
@@ -225,7 +251,8 @@ Public Class AdminTests
         Dim text As Process = Process.Start(New ProcessStartInfo("pdftotext", "'" & pdf & "' -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim printed As String = text.StandardOutput.ReadToEnd()
         Assert.Contains("EMPLOYEE NAME: Super User", printed)
-        Assert.Contains("TOTAL HOURS: 0 Hrs 0 Mins 0 Secs", printed)
+        Assert.Contains("TOTAL HOURS: 40 Hrs 0 Mins 0 Secs", printed)
+        Assert.Equal(2, printed.Count(Function(c) c = ControlChars.FormFeed))
     End Sub
 
     <Fact>
@@ -236,11 +263,15 @@ Public Class AdminTests
                       form = CType(Application.OpenForms.Cast(Of Form).Single(Function(f) TypeOf f Is frmAdminNewEmp), frmAdminNewEmp)
                       Part(form, "txFname").Text = "Cy"
                       Part(form, "txLname").Text = "O'Neil"
+                      Part(form, "txPassword").Text = "77"
+                      CType(Part(form, "btnDoRegister"), Button).PerformClick()
+                      Part(form, "txPassword").Text = ""
+                      CType(Part(form, "btnDoRegister"), Button).PerformClick()
                       CType(Part(form, "btnDoRegister"), Button).PerformClick()
                       CType(Part(form, "btnCancel"), Button).PerformClick()
                   End Sub)
         admin.btnNewEmployee.PerformClick()
-        Assert.Equal(1, Query("select * from Employee where Lname = 'O''Neil' and role = 1").Rows.Count)
+        Assert.Equal({"77", "", ""}, Query("select * from Employee where Lname = 'O''Neil' and role = 1").Rows.Cast(Of DataRow).Select(Function(r) If(IsDBNull(r("Password")), "", CStr(r("Password")))))
         admin.btnRegisterNew.PerformClick()
         Assert.Contains("Cy O'Neil", admin.cbAllEmployeeList.Items.Cast(Of Employee).Select(Function(e) e.FullName))
 

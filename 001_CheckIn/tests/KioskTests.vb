@@ -43,12 +43,22 @@ Public Class KioskTests
     <Fact>
     Public Sub SwipeChecksInThenOut()
         StartKiosk()
-        Assert.EndsWith("Card: 1001  Action: CHECK IN Successful!", Swipe("1001"))
+        ' A locale that writes the day before the month.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Using boxes As New MessageBoxes()
+                Assert.EndsWith("Card: 1001  Action: CHECK IN Successful!", Swipe("1001"))
+                Assert.Empty(boxes.Texts)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Dim card As DataRow = Query("select * from EmployeeCard").Rows(0)
         Dim visit As DataRow = Query("select * from EmployeeLog").Rows(0)
         Assert.True(CBool(card("ischeckedin")))
         Assert.Equal(visit("ID"), card("lastactionid"))
-        Assert.IsType(Of Date)(visit("intime"))
+        Assert.Equal(Today, CDate(visit("intime")).Date)
         Assert.Equal(DBNull.Value, visit("outtime"))
 
         Assert.EndsWith("Card: 1001  Action: CHECK OUT Successful!", Swipe("1001"))
@@ -60,10 +70,18 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub UnknownCardIsRefused()
+    Public Sub UnknownCardIsRefusedAndAFailedVisitIsNoCheckIn()
         StartKiosk()
         Assert.EndsWith(" - Card ID: 9999 Error: invalid card.", Swipe("9999"))
         Assert.Equal(0, Query("select * from EmployeeLog").Rows.Count)
+
+        Execute("create trigger nolog before insert on EmployeeLog begin select raise(abort, 'disk full'); end")
+        Using boxes As New MessageBoxes()
+            Assert.EndsWith("Card: 1001  Action: CHECK IN Failed.", Swipe("1001"))
+            Assert.Contains("disk full", boxes.Texts(0))
+        End Using
+        Dim card As DataRow = Query("select * from EmployeeCard").Rows(0)
+        Assert.Equal({False, True}, {CBool(card("ischeckedin")), IsDBNull(card("lastactionid"))})
     End Sub
 
     <Fact>
