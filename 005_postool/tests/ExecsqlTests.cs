@@ -254,9 +254,18 @@ namespace postool.Tests
             var tables = Field<ListBox>("listBox1");
             tables.SelectedItems.Add("zipmap");
             tables.SelectedItems.Add("employee");
+            tables.SelectedItems.Remove("employee");
+            tables.SelectedItems.Remove("zipmap");
+            tables.SelectedItems.Add("zipmap");
+            tables.SelectedItems.Add("employee");
+            // A row that holds the database's name stays as it is.
+            Execute("INSERT INTO zipmap VALUES ('10003', '" + Database + "', 1)");
             foreach (var export in new[] { "btOutTables", "btOutPhone", "btOutMenu" })
                 Click(export, Choose(Path.Combine(folder, export + ".sql")));
-            Assert.Contains("CREATE TABLE `employee`", File.ReadAllText(Path.Combine(folder, "btOutTables.sql")));
+            string exported = File.ReadAllText(Path.Combine(folder, "btOutTables.sql"));
+            Assert.Contains("CREATE TABLE `employee`", exported);
+            Assert.Contains("('10003','" + Database + "',1)", exported);
+            Assert.Single(System.Text.RegularExpressions.Regex.Matches(exported, "USE `" + Database + "`;"));
             Assert.Contains("CREATE TABLE `customernotes`", File.ReadAllText(Path.Combine(folder, "btOutPhone.sql")));
             Assert.Contains("CREATE TABLE `submenu`", File.ReadAllText(Path.Combine(folder, "btOutMenu.sql")));
         }
@@ -294,22 +303,12 @@ namespace postool.Tests
                 + "\"O'Brien\",1 Main St,Springfield,IL,62701,217-555-0100\n"
                 + "Cy,4 Ash St,Springfield,IL,62701,217-555-0103\n"
                 + "Cy,4 Ash St,Springfield,IL,62701,217-555-0103\n"
-                + "Back\\Slash,2 Elm St,Springfield,IL,62702,217-555-0101\n");
+                + "Back\\Slash,2 Elm St,Springfield,IL,62702,217-555-0101\n\n");
             File.WriteAllText(Path.Combine(csv, "b.csv"), "name,street,city,state,zip,phone\nAnn,3 Oak St,Urbana,IL,61801,217-555-0102\n");
-            // The import's SQL selects the jalnoto database itself: its customer table is kept
-            // aside and put back as it was.
-            Execute("CREATE TABLE saved LIKE jalnoto.customer; INSERT INTO saved SELECT * FROM jalnoto.customer");
-            try
-            {
-                var texts = Click("btReadPhoneNum", Choose(csv));
-                Assert.Equal("完成.共导入 2 个文件,共 4个记录。", texts.Last());
-                var rows = Query("select Name, Street, phone1 from jalnoto.customer order by CustomerID").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1] + "|" + r[2]);
-                Assert.Equal(new[] { "O Brien|1 Main St|2175550100", "Cy|4 Ash St|2175550103", "Back\\Slash|2 Elm St|2175550101", "Ann|3 Oak St|2175550102" }, rows);
-            }
-            finally
-            {
-                Execute("DROP TABLE jalnoto.customer; CREATE TABLE jalnoto.customer LIKE saved; INSERT INTO jalnoto.customer SELECT * FROM saved");
-            }
+            var texts = Click("btReadPhoneNum", Choose(csv));
+            Assert.Equal("完成.共导入 2 个文件,共 4个记录。", texts.Last());
+            var rows = Query("select Name, Street, phone1 from customer order by CustomerID").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1] + "|" + r[2]);
+            Assert.Equal(new[] { "O Brien|1 Main St|2175550100", "Cy|4 Ash St|2175550103", "Back\\Slash|2 Elm St|2175550101", "Ann|3 Oak St|2175550102" }, rows);
         }
 
         [Fact]

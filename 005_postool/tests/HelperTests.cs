@@ -34,6 +34,11 @@ namespace postool.Tests
             DataTable nodes = XmlClass.ConvertXmlNodeListToDataTable(XmlClass.getNodeList("zip", XmlClass.getXmlDoc("<r><zip><a>1</a><b>2</b><a>3</a></zip></r>")));
             Assert.Equal(new[] { "a", "b", "a3" }, new[] { nodes.Columns[0].ColumnName, nodes.Columns[1].ColumnName, nodes.Columns[2].ColumnName });
             Assert.Equal(new object[] { "1", "2", "3" }, nodes.Rows[0].ItemArray);
+
+            // A later node without the last child, and a name that matches no node.
+            nodes = XmlClass.ConvertXmlNodeListToDataTable(XmlClass.getNodeList("zip", XmlClass.getXmlDoc("<r><zip><a>1</a><b>2</b></zip><zip><a>3</a></zip></r>")));
+            Assert.Equal(new object[] { "3", "" }, nodes.Rows[1].ItemArray);
+            Assert.Equal(0, XmlClass.ConvertXmlNodeListToDataTable(XmlClass.getNodeList("none", XmlClass.getXmlDoc("<r/>"))).Rows.Count);
         }
 
         [Fact]

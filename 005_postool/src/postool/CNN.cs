@@ -1,5 +1,6 @@
 using System;
 using System.Collections;
+using System.Configuration;
 using System.Data;
 using System.Diagnostics;
 using System.IO;
@@ -14,10 +15,14 @@ namespace postool
     public sealed class CNN
     {
         #region Settings
-        // The administrator account the tools log in with, on the server of GlobalLib.connStr.
+        // The administrator account the tools log in with, on the server of GlobalLib.connStr; its
+        // password, also the tool's entry password, and the POS accounts' are the application's
+        // settings.
         public static string ServerName = "127.0.0.1";
         public static string UserName = "root";
-        public static string UserPass = "PASSWORD_PLACEHOLDER";
+        public static string UserPass = ConfigurationManager.AppSettings["UserPass"];
+        public static string JalnotoPass = ConfigurationManager.AppSettings["JalnotoPass"];
+        public static string JalnotologPass = ConfigurationManager.AppSettings["JalnotologPass"];
         public static string DBname = "jalnoto";
         public static string ServerCode = "utf8";
         public static string CreditLogFile = "credit.log";

@@ -17,7 +17,7 @@ namespace postool
     public sealed class GlobalLib
     {
         // connection string for custom program
-        public static String connStr = "server=127.0.0.1;user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=jalnoto; pooling=false;Allow Zero Datetime=true";
+        public static String connStr = "server=127.0.0.1;user id=jalnoto; password=" + CNN.JalnotoPass + "; database=jalnoto; pooling=false;Allow Zero Datetime=true";
         
         // tool functions
         public static string GetPath(string Filename)
@@ -48,16 +48,16 @@ namespace postool
                 // An empty CNN.DBname falls back to the jalnoto database; otherwise the named
                 // database is used on the same server.
                 if (CNN.DBname == "")
-                    connStr = "server=127.0.0.1;user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=jalnoto; pooling=false";
+                    connStr = "server=127.0.0.1;user id=jalnoto; password=" + CNN.JalnotoPass + "; database=jalnoto; pooling=false";
                 else
-                    connStr = "server=127.0.0.1;user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=" + CNN.DBname + "; pooling=false";
+                    connStr = "server=127.0.0.1;user id=jalnoto; password=" + CNN.JalnotoPass + "; database=" + CNN.DBname + "; pooling=false";
             }
             else
             {
                 if (CNN.DBname == "")
-                    connStr = "server=" + DBdir + ";user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=jalnoto; pooling=false";
+                    connStr = "server=" + DBdir + ";user id=jalnoto; password=" + CNN.JalnotoPass + "; database=jalnoto; pooling=false";
                 else
-                    connStr = "server=" + DBdir + ";user id=jalnoto; password=PASSWORD_PLACEHOLDER; database=" + CNN.DBname + "; pooling=false";
+                    connStr = "server=" + DBdir + ";user id=jalnoto; password=" + CNN.JalnotoPass + "; database=" + CNN.DBname + "; pooling=false";
             }
             // Appended in every branch so zero dates read back instead of failing, matching the
             // default connStr field.
@@ -387,28 +387,31 @@ namespace postool
         /// <param name="mylist"></param>
         public static void GetStructionInfo(IDbConnection conn, String cmd, ref ArrayList mylist)
         {
-            // The list is cleared first, so on any error the caller gets an empty or partial list
-            // with no message.
+            // The list is cleared first, so on any error the caller gets an empty or partial list.
             mylist.Clear();
             MySqlConnection nconn = (MySqlConnection)conn;
             MySqlCommand nrecordset = new MySqlCommand(cmd, nconn);
 
+            MySqlDataReader nmyReader = null;
             try
             {
-                MySqlDataReader nmyReader = nrecordset.ExecuteReader();
+                nmyReader = nrecordset.ExecuteReader();
 
                 while (nmyReader.Read())
                 {
                     // Only the first column is read; GetString throws on a NULL value there.
                     mylist.Add(nmyReader.GetString(0));
                 }
-                // The reader is closed only on the success path; an exception inside the loop
-                // leaves it open on this connection.
+            }
+            catch (MySqlException e)
+            {
+                MessageBox.Show("Failed to get struction information: " + e.Message);
+            }
+            finally
+            {
+                // Closed on every path, so the connection takes the next command.
                 if (nmyReader != null)
                     nmyReader.Close();
-            }
-            catch (MySqlException)
-            {
             }
         }//GetStructionInfo
 

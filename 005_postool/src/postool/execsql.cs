@@ -208,7 +208,7 @@ namespace postool
 
 		private void button6_Click(object sender, System.EventArgs e)
 		{
-			if(textBox2.Text == "PASSWORD_PLACEHOLDER")
+			if(textBox2.Text == CNN.UserPass)
 			{
 				this.button6.Visible = false;
 				this.textBox2.Visible = false;
@@ -245,23 +245,12 @@ namespace postool
 
 		private void listBox1_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
-			this.textBox1.Text = "select * from " + this.listBox1.SelectedItem.ToString();
+			if (this.listBox1.SelectedItem != null) // none is left after the last one is deselected
+				this.textBox1.Text = "select * from " + this.listBox1.SelectedItem.ToString();
 		}
 
 		private void execsql_Load(object sender, System.EventArgs e)
 		{
-            string strHNm = Dns.GetHostName();
-            if (strHNm.ToLower() == "work")
-            {
-                this.button6.Visible = false;
-                this.textBox2.Visible = false;
-                this.label1.Visible = false;
-                this.button2.Visible = true;
-                this.groupBox1.Visible = true;
-                CNN.UserPass = "PASSWORD_PLACEHOLDER";
-                this.startLoad();
-            } 
-
 		}
 
 		private void btUnLockAll_Click(object sender, System.EventArgs e)
@@ -502,21 +491,22 @@ namespace postool
                 conn2.ConnectionString = "server=" + CNN.ServerName + ";user id=" + CNN.UserName + "; password=" + CNN.UserPass + "; database=mysql; pooling=false;Allow Zero Datetime=true";
                 conn2.Open();
                 string UserName = "jalnoto";
+                string pass = MySqlHelper.EscapeString(CNN.JalnotoPass);
                 dt = new DataTable();
                 strSql = "SELECT GRANTEE FROM USER_PRIVILEGES where GRANTEE   = \"'" + UserName + "'@'%'\";";
                 GlobalLib.TableFill(conn1, strSql, ref dt);
                 if (dt.Rows.Count == 0)
                 {
-                    strSql = "CREATE USER '" + UserName + "' IDENTIFIED BY  'PASSWORD_PLACEHOLDER';";
+                    strSql = "CREATE USER '" + UserName + "' IDENTIFIED BY  '" + pass + "';";
                     GlobalLib.UpdateDB(conn2, strSql);
-                    strSql = "GRANT ALL   ON  " + CNN.DBname + ".* to " + UserName + "@'%' IDENTIFIED BY 'PASSWORD_PLACEHOLDER';";
+                    strSql = "GRANT ALL   ON  " + CNN.DBname + ".* to " + UserName + "@'%' IDENTIFIED BY '" + pass + "';";
                     GlobalLib.UpdateDB(conn2, strSql);
                     if (CNN.DBname.ToLower() != "jalnotodb")
                     {
-                        strSql = "GRANT ALL   ON  jalnotodb.* to " + UserName + "@'%' IDENTIFIED BY 'PASSWORD_PLACEHOLDER';";
+                        strSql = "GRANT ALL   ON  jalnotodb.* to " + UserName + "@'%' IDENTIFIED BY '" + pass + "';";
                         GlobalLib.UpdateDB(conn2, strSql);
                     }
-                    strSql = "GRANT ALL   ON  jalnotolog.* to " + UserName + "@'%' IDENTIFIED BY 'PASSWORD_PLACEHOLDER';";
+                    strSql = "GRANT ALL   ON  jalnotolog.* to " + UserName + "@'%' IDENTIFIED BY '" + pass + "';";
                     GlobalLib.UpdateDB(conn2, strSql);
                     MessageBox.Show("用户名:  " + UserName + " 创建完成，并已设置权限 。");
                 }
@@ -526,14 +516,15 @@ namespace postool
                 }
 
                 UserName = "jalnotolog";
+                pass = MySqlHelper.EscapeString(CNN.JalnotologPass);
                 dt = new DataTable();
                 strSql = "SELECT GRANTEE FROM USER_PRIVILEGES where GRANTEE   = \"'" + UserName + "'@'%'\";";
                 GlobalLib.TableFill(conn1, strSql, ref dt);
                 if (dt.Rows.Count == 0)
                 {
-                    strSql = "CREATE USER '" + UserName + "' IDENTIFIED BY  'LOG_PASSWORD_PLACEHOLDER';";
+                    strSql = "CREATE USER '" + UserName + "' IDENTIFIED BY  '" + pass + "';";
                     GlobalLib.UpdateDB(conn2, strSql);
-                    strSql = "GRANT INSERT   ON  jalnotolog.* to " + UserName + "@'%' IDENTIFIED BY 'LOG_PASSWORD_PLACEHOLDER';";
+                    strSql = "GRANT INSERT   ON  jalnotolog.* to " + UserName + "@'%' IDENTIFIED BY '" + pass + "';";
                     GlobalLib.UpdateDB(conn2, strSql);
                     MessageBox.Show("用户名:  " + UserName + " 创建完成，并已设置权限 。");
                 }
@@ -669,6 +660,7 @@ namespace postool
                         {
                             System.IO.File.Delete(filepath1 + "\\" + recfile + ".tmp");
                         }
+                        conn2.Close();
                         return ;
                     }
 
@@ -726,9 +718,9 @@ namespace postool
             mywriter.WriteLine(@"-- Current Database: `Jalnoto`");
             mywriter.WriteLine(@"--");
             mywriter.WriteLine(@"");
-            mywriter.WriteLine(@"CREATE DATABASE /*!32312 IF NOT EXISTS*/ `jalnoto` /*!40100 DEFAULT CHARACTER SET utf8 */;");
+            mywriter.WriteLine(@"CREATE DATABASE /*!32312 IF NOT EXISTS*/ `" + CNN.DBname + "` /*!40100 DEFAULT CHARACTER SET utf8 */;");
             mywriter.WriteLine(@"");
-            mywriter.WriteLine(@"USE `Jalnoto`;");
+            mywriter.WriteLine(@"USE `" + CNN.DBname + "`;");
             mywriter.WriteLine(@"");
             mywriter.Flush();
  
@@ -771,12 +763,13 @@ namespace postool
                 {
 
                     string[] LineData = txtLineValue.Split(",".ToCharArray());
-                    if (Name != LineData[0].Replace("\"", "").Trim()
+                    // A line without the six fields, such as a blank one, is passed over.
+                    if (LineData.Length >= 6 && (Name != LineData[0].Replace("\"", "").Trim()
                        || Street != LineData[1].Replace("\"", "").Trim()
                        || City != LineData[2].Replace("\"", "").Trim()
                        || State != LineData[3].Replace("\"", "").Trim()
                        || zip != LineData[4].Replace("\"", "").Trim()
-                       || Phone1 != LineData[5].Replace("\"", "").Replace("-", "").Trim())
+                       || Phone1 != LineData[5].Replace("\"", "").Replace("-", "").Trim()))
                     {
                         recNum = recNum + 1;
                         Name = LineData[0].Replace("\"", "").Replace("'", " ").Replace("\"", "").Trim();
@@ -926,7 +919,9 @@ namespace postool
                         string mytext = mywriter.ReadToEnd();
                         mywriter.Close();
                         mystream.Close();
-                        CNN.WriteFile3(strFileName, mytext.Replace("jalnoto", "\r\n\r\nUSE `jalnoto`;\r\n"));
+                        // The database's name in the dump's header line becomes a USE statement.
+                        int at = mytext.IndexOf(CNN.DBname);
+                        CNN.WriteFile3(strFileName, mytext.Remove(at, CNN.DBname.Length).Insert(at, "\r\n\r\nUSE `" + CNN.DBname + "`;\r\n"));
                     }
                     catch { }
 
@@ -976,7 +971,9 @@ namespace postool
                         string mytext = mywriter.ReadToEnd();
                         mywriter.Close();
                         mystream.Close();
-                        CNN.WriteFile3(strFileName, mytext.Replace("jalnoto", "\r\n\r\nUSE `jalnoto`;\r\n"));
+                        // The database's name in the dump's header line becomes a USE statement.
+                        int at = mytext.IndexOf(CNN.DBname);
+                        CNN.WriteFile3(strFileName, mytext.Remove(at, CNN.DBname.Length).Insert(at, "\r\n\r\nUSE `" + CNN.DBname + "`;\r\n"));
                     }
                     catch { }
 
@@ -1026,7 +1023,9 @@ namespace postool
                         string mytext = mywriter.ReadToEnd();
                         mywriter.Close();
                         mystream.Close();
-                        CNN.WriteFile3(strFileName, mytext.Replace("jalnoto", "\r\n\r\nUSE `jalnoto`;\r\n"));
+                        // The database's name in the dump's header line becomes a USE statement.
+                        int at = mytext.IndexOf(CNN.DBname);
+                        CNN.WriteFile3(strFileName, mytext.Remove(at, CNN.DBname.Length).Insert(at, "\r\n\r\nUSE `" + CNN.DBname + "`;\r\n"));
                     }
                     catch { }
 

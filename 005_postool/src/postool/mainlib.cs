@@ -248,13 +248,12 @@ namespace postool
             fk3.UpdateRule = System.Data.Rule.Cascade;
             fk3.AcceptRejectRule = System.Data.AcceptRejectRule.Cascade;
 
-            // A constraint is added only when the table has none. The primary key set above
-            // already counts as one.
-            if (CNN.menudatatable.Constraints.Count == 0)
+            // Each foreign key is added once; the primary key set above is a constraint too.
+            if (!CNN.menudatatable.Constraints.Contains("DishMenu"))
             {
                 CNN.menudatatable.Constraints.Add(fk1);
             }
-            if (CNN.printsettable.Constraints.Count == 0)
+            if (!CNN.printsettable.Constraints.Contains("Printerset"))
             {
                 CNN.printsettable.Constraints.Add(fk2);
             }
@@ -303,7 +302,7 @@ namespace postool
             fk1.DeleteRule = System.Data.Rule.SetNull;
             fk1.UpdateRule = System.Data.Rule.Cascade;
             fk1.AcceptRejectRule = System.Data.AcceptRejectRule.Cascade;
-            if (CNN.specialdatatable.Constraints.Count == 0)
+            if (!CNN.specialdatatable.Constraints.Contains("Spcecial"))
             {
                 CNN.specialdatatable.Constraints.Add(fk1);
             }
@@ -336,9 +335,8 @@ namespace postool
         public static void loadMenuCatagory(ref IDbConnection conn)
         {
             int intHour = Convert.ToInt32(DateTime.Now.Hour.ToString());
-            // Reads spcat but stores the result in CNN.menucattable, replacing the table that
-            // loadMENUtable built.
-            string sql = "select * from spcat where StartTime <= " + intHour + " and EndTime >=" + intHour + " order by ShowSeq, MenuCatagoryID";
+            // The categories open at this hour, replacing the table that loadMENUtable built.
+            string sql = "select * from menucatagory where StartTime <= " + intHour + " and EndTime >=" + intHour + " order by ShowSeq, MenuCatagoryID";
 
             CNN.menucattable = GlobalLib.TableFill(conn, sql, null);
         }

@@ -182,7 +182,9 @@ namespace prisatra
         {
             DataTable dt = new DataTable();
             int _n1 = 0;
-            // Throws when xnl is empty, because Item(0) returns null.
+            // An empty list gives an empty table.
+            if (xnl.Count == 0)
+                return dt;
             foreach (XmlNode _xn in xnl.Item(0).ChildNodes)
             {
                 _n1 += 1;
@@ -203,8 +205,8 @@ namespace prisatra
                 for (int j = 0; j < n2; j++)
                 {
                     // Matched by position, not by name, so this relies on every node having the
-                    // same child layout as the first.
-                    dr[j] = xnl.Item(i).ChildNodes[j].InnerText;
+                    // same child layout as the first; a node with fewer children leaves the rest empty.
+                    dr[j] = xnl.Item(i).ChildNodes[j]?.InnerText ?? "";
                 }
                 dt.Rows.Add(dr);
             }
