@@ -60,9 +60,9 @@ Public Class frmMain
 
         ' A False result shows the failure message and skips every import.
         If GlobalLib.InitMysqlDB(MySqlconn, MySqlConStr) Then
-            ' Nothing on the server is deleted until a source is open and the user confirms.
+            ' Nothing on the server is deleted until a source has opened and the user confirms.
             ' Cancel leaves the server tables unchanged.
-            If conn Is Nothing OrElse conn.State <> ConnectionState.Open Then
+            If conn Is Nothing Then
                 MsgBox("Access DB connection failed , Please Confirm password is connrect")
             ElseIf MessageBox.Show(" Mysql  DB connection Ok.  Click OK to import data from access database. this will erase all data before!", "Export to Database", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
                 ' Each call empties one server table and refills it before the next call starts,
@@ -112,7 +112,8 @@ Public Class frmMain
         End If
 
         ' Both closes run on every path through the handler, including Cancel at the prompt and a
-        ' failed connection test; conn is unset until a source is chosen.
+        ' failed connection test; conn is unset until a source opens. A closed source is opened
+        ' again by the fills of the next OK.
         If conn IsNot Nothing Then conn.Close()
         MySqlconn.Close()
 
@@ -150,6 +151,7 @@ Public Class frmMain
         If GlobalLib.InitDB(conn, conString) Then
             MsgBox("Access DB connection Ok.")
         Else
+            conn = Nothing
             MsgBox("Access DB connection failed , Please Confirm password is connrect")
         End If
 

@@ -72,6 +72,10 @@ Public Class ImportTests
     <Fact>
     Public Sub ImportRefillsEveryTableFromTheSource()
         ChooseDatabase("source.mdb")
+        ' A wrong server password first: the source stays chosen for the next OK.
+        form.txtpassword.Text = "wrong"
+        Import()
+        form.txtpassword.Text = "PASSWORD_PLACEHOLDER"
         ' A locale with a decimal comma, as on many of the machines the tool runs on.
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
@@ -108,6 +112,8 @@ Public Class ImportTests
 
     <Fact>
     Public Sub NoSourceWrongPasswordAndCancelChangeNothing()
+        ChooseDatabase("source.mdb")
+        ChooseDatabase("broken.mdb")
         Assert.Equal({"Access DB connection failed , Please Confirm password is connrect"}, Import())
         ChooseDatabase("source.mdb")
         form.txtpassword.Text = "wrong"
