@@ -171,8 +171,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         ' The delete runs before the source is read. The server table is therefore empty even when
         ' the source has no rows and no insert follows.
         sql = "delete from comboinfo"
@@ -251,8 +249,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         ' The backticks are required because a hyphen is not allowed in an unquoted MySQL
         ' identifier. Without them the name would parse as comboinfo minus org.
         sql = "delete from `comboinfo-org`"
@@ -314,8 +310,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from coupon"
         UpdateMySqlDB(MySqlconn, sql)
@@ -394,8 +388,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -446,8 +438,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -614,8 +604,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -735,8 +723,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -835,8 +821,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -909,8 +893,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -1006,8 +988,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -1097,8 +1077,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -1167,8 +1145,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -1258,8 +1234,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -1328,8 +1302,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -1452,8 +1424,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -1510,8 +1480,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -1685,8 +1653,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -1768,8 +1734,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -1825,8 +1789,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -1896,8 +1858,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -1965,8 +1925,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -2042,8 +2000,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -2155,8 +2111,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -2228,8 +2182,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -2382,8 +2334,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -2462,8 +2412,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -2545,8 +2493,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -2711,8 +2657,6 @@ Public Class frmMain
         Dim Tbl As DataTable
         Dim aRow As DataRow
 
-        Dim newRow As DataRow
-
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
 
@@ -2781,8 +2725,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
@@ -2857,8 +2799,6 @@ Public Class frmMain
         Dim sql As String
         Dim Tbl As DataTable
         Dim aRow As DataRow
-
-        Dim newRow As DataRow
 
         sql = "delete from " & tablename
         UpdateMySqlDB(MySqlconn, sql)
