@@ -78,9 +78,9 @@ Public Class frmAdminReport
         'If All employees is selected, then loop through the selected employee list
 
         If empID = -1 Then
-            Dim totalHrsA As Integer = 0
-            Dim totalHrsB As Integer = 0
-            Dim totalHrsC As Integer = 0
+            Dim totalHrs As Integer = 0
+            Dim totalMins As Integer = 0
+            Dim totalSecs As Integer = 0
 
             For Each selEmployee In selectedEmpList
                 strText = "CARD ID: " & selEmployee.GetCardID()
@@ -106,20 +106,20 @@ Public Class frmAdminReport
                         If CStr(aRow("cardID")).Equals(selEmployee.GetCardID()) Then
                             Dim tStart As Date = CType(aRow("intime"), Date)
                             Dim tEnd As Date = CType(aRow("outtime"), Date)
-                            Call DateLib.TimeDifference(tStart, tEnd, totalHrsA, totalHrsB, totalHrsC)
+                            Call DateLib.TimeDifference(tStart, tEnd, totalHrs, totalMins, totalSecs)
                         End If
                     End If
                 Next
-                strText = "TOTAL HOURS: " & totalHrsA & " Hrs " & totalHrsB & " Mins " & totalHrsC & " Secs"
+                strText = "TOTAL HOURS: " & totalHrs & " Hrs " & totalMins & " Mins " & totalSecs & " Secs"
                 Me.lbMessageBox.Items.Add(strText)
 
-                Dim totalSec As Double = selEmployee.GetWage()
-                Dim tmpVar As Double = 0
+                Dim wage As Double = selEmployee.GetWage()
+                Dim totalPay As Double = 0
 
                 ' Pay is the hourly wage times the hours as a fraction. For example, a wage of 12
                 ' with 7 Hrs 30 Mins 0 Secs gives 12 * 7.5 = 90.
-                tmpVar = totalSec * (totalHrsA + (totalHrsB / 60.0) + ((totalHrsC / 60.0) / 60.0))
-                strText = "TOTAL PAY: " & formatCurrency(tmpVar, 100)
+                totalPay = wage * (totalHrs + (totalMins / 60.0) + ((totalSecs / 60.0) / 60.0))
+                strText = "TOTAL PAY: " & formatCurrency(totalPay, 100)
                 Me.lbMessageBox.Items.Add(strText)
 
                 ' This adds a blank line between employees.
@@ -127,9 +127,9 @@ Public Class frmAdminReport
                 Me.lbMessageBox.Items.Add(strText)
 
                 ' The counters are zeroed so the next employee starts from nothing.
-                totalHrsA = 0
-                totalHrsB = 0
-                totalHrsC = 0
+                totalHrs = 0
+                totalMins = 0
+                totalSecs = 0
             Next
 
             'else if an employee is selected, then find that employee in register_employee table, then load that employee
@@ -149,9 +149,9 @@ Public Class frmAdminReport
             strText = "TO: " & dtEndDate.ToShortDateString()
             Me.lbMessageBox.Items.Add(strText)
 
-            Dim totalHrsA As Integer = 0
-            Dim totalHrsB As Integer = 0
-            Dim totalHrsC As Integer = 0
+            Dim totalHrs As Integer = 0
+            Dim totalMins As Integer = 0
+            Dim totalSecs As Integer = 0
 
             ' Here logDrs was loaded by this employee's card, so rows are not filtered again.
             For Each aRow In logDrs
@@ -159,17 +159,17 @@ Public Class frmAdminReport
                 Else
                     Dim tStart As Date = CType(aRow("intime"), Date)
                     Dim tEnd As Date = CType(aRow("outtime"), Date)
-                    Call DateLib.TimeDifference(tStart, tEnd, totalHrsA, totalHrsB, totalHrsC)
+                    Call DateLib.TimeDifference(tStart, tEnd, totalHrs, totalMins, totalSecs)
                 End If
             Next
-            strText = "TOTAL HOURS: " & totalHrsA & " Hrs " & totalHrsB & " Mins " & totalHrsC & " Secs"
+            strText = "TOTAL HOURS: " & totalHrs & " Hrs " & totalMins & " Mins " & totalSecs & " Secs"
             Me.lbMessageBox.Items.Add(strText)
 
-            Dim totalSec As Double = selEmployee.GetWage()
-            Dim tmpVar As Double = 0
+            Dim wage As Double = selEmployee.GetWage()
+            Dim totalPay As Double = 0
 
-            tmpVar = totalSec * (totalHrsA + (totalHrsB / 60.0) + ((totalHrsC / 60.0) / 60.0))
-            strText = "TOTAL PAY: " & formatCurrency(tmpVar, 100)
+            totalPay = wage * (totalHrs + (totalMins / 60.0) + ((totalSecs / 60.0) / 60.0))
+            strText = "TOTAL PAY: " & formatCurrency(totalPay, 100)
             Me.lbMessageBox.Items.Add(strText)
 
             strText = "EVENT HISTORY: (CHECK-IN => CHECK-OUT)"

@@ -9,9 +9,6 @@ Imports System.Data
 Imports System.Windows.Forms
 Imports System.Data.Odbc
 
-Imports CheckIn.clsDBUtil
-Imports CheckIn.clsIni
-
 Imports CheckIn.GlobalLib
 Imports CheckIn.MainLib
 Imports CheckIn.LoginLib

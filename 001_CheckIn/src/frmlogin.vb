@@ -209,11 +209,11 @@ Public Class frmlogin
     Public Shared Function getloginrole() As Integer
         Dim staff As DataRow()
         Dim password As String
-        Dim getx As New CheckIn.frmlogin
-        getx.ShowDialog()
+        Dim login As New CheckIn.frmlogin
+        login.ShowDialog()
 
-        password = getx.password
-        getx.Dispose()
+        password = login.password
+        login.Dispose()
         If password = String.Empty Then
             Return (-1)
         Else
