@@ -102,7 +102,7 @@ Module GlobalLib
         Dim myodcconn As OdbcConnection = DirectCast(conn, OdbcConnection)
         ' The builder derives the insert, update and delete commands from SelectCommand, so cmd
         ' must select one table that has a primary key.
-        Dim custDB As New OdbcCommandBuilder(mydataadapter)
+        Dim cmdBuilder As New OdbcCommandBuilder(mydataadapter)
         Try
             mydataadapter.SelectCommand = New OdbcCommand(cmd, myodcconn)
             mydataadapter.Update(mydatatable)
@@ -117,8 +117,8 @@ Module GlobalLib
 
     Public Function UpdateMySqlDB(ByVal conn As IDbConnection, ByVal cmd As String) As Integer
 
-        Dim myodcconn As MySqlConnection = DirectCast(conn, MySqlConnection)
-        Dim mycmd As New MySqlCommand(cmd, myodcconn)
+        Dim mysqlconn As MySqlConnection = DirectCast(conn, MySqlConnection)
+        Dim mycmd As New MySqlCommand(cmd, mysqlconn)
 
         Try
             Return mycmd.ExecuteNonQuery
@@ -149,10 +149,10 @@ Module GlobalLib
 
     Public Sub MySqlTableFill(ByVal conn As IDbConnection, ByVal cmd As String, ByRef mydatatable As DataTable)
         mydatatable = New DataTable
-        Dim myodcconn As MySqlConnection = DirectCast(conn, MySqlConnection)
+        Dim mysqlconn As MySqlConnection = DirectCast(conn, MySqlConnection)
         Dim mydataadapter As New MySqlDataAdapter
         Try
-            mydataadapter.SelectCommand = New MySqlCommand(cmd, myodcconn)
+            mydataadapter.SelectCommand = New MySqlCommand(cmd, mysqlconn)
             mydataadapter.Fill(mydatatable)
         Catch e As MySqlException
             MsgBox(e.Message)
@@ -166,11 +166,11 @@ Module GlobalLib
     Public Sub GetStructionInfo(ByVal conn As IDbConnection, ByVal cmd As String, ByRef mydatatable As DataTable)
 
         mydatatable = New DataTable
-        Dim myodcconn As MySqlConnection = DirectCast(conn, MySqlConnection)
+        Dim mysqlconn As MySqlConnection = DirectCast(conn, MySqlConnection)
         Dim col As New DataColumn("Name", GetType(String))
         mydatatable.Columns.Add(col)
 
-        Dim mycmd As New MySqlCommand(cmd, myodcconn)
+        Dim mycmd As New MySqlCommand(cmd, mysqlconn)
         Dim myreader As MySqlDataReader = Nothing
 
         Try

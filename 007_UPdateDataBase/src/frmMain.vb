@@ -39,7 +39,7 @@ Partial Public Class frmMain
                                      "Export to Database", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.OK Then
 
                 Try
-                    Dim cmd As Object
+                    Dim cmd As String
                     Dim dt As DataTable
 
                     cmd = "select column_name from information_schema.columns where table_schema = database() and table_name = 'coupon'"
