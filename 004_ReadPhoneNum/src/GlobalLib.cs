@@ -38,20 +38,18 @@ namespace ReadPhoneNum
         /// </summary>
         public static bool InitDB(ref IDbConnection conn, string connStr)
         {
-            bool blnInitDB;
             conn = new MySqlConnection();
             conn.ConnectionString = connStr;
             try
             {
                 conn.Open();
-                blnInitDB = true;
+                return true;
             }
             catch (MySqlException ex)
             {
                 MessageBox.Show(ex.Message);
-                blnInitDB = false;
+                return false;
             }
-            return blnInitDB;
         }
 
         /// <summary>
@@ -122,22 +120,21 @@ namespace ReadPhoneNum
         /// </summary>
         public static int UpdateDB(IDbConnection conn, string cmd)
         {
-            int functionReturnValue = 0;
             MySqlConnection conn2 = (MySqlConnection)conn;
             MySqlCommand userCommand = new MySqlCommand(cmd, conn2);
             try
             {
-                functionReturnValue = userCommand.ExecuteNonQuery();
+                return userCommand.ExecuteNonQuery();
             }
             catch (MySqlException ex)
             {
                 MessageBox.Show(ex.Message);
                 MessageBox.Show(cmd);
             }
-            return functionReturnValue;
+            return 0;
         }
 
-        public static void readfill(IDbConnection conn, ref int myReader, string cmd) /* 返回单一结果 */
+        public static void readfill(IDbConnection conn, ref int result, string cmd) /* 返回单一结果 */
         {
             MySqlConnection conn2 = (MySqlConnection)conn;
             MySqlCommand mycommand = new MySqlCommand(cmd, conn2);
@@ -145,39 +142,39 @@ namespace ReadPhoneNum
             // turns into 0.
             if (mycommand.ExecuteScalar() == System.DBNull.Value)
             {
-                myReader = 0;
+                result = 0;
             }
             else
             {
-                myReader = Convert.ToInt32(mycommand.ExecuteScalar());
+                result = Convert.ToInt32(mycommand.ExecuteScalar());
             }
         }
 
-        public static void readfill(IDbConnection conn, ref string myReader, string cmd) /* 返回单一结果 */
+        public static void readfill(IDbConnection conn, ref string result, string cmd) /* 返回单一结果 */
         {
             MySqlConnection conn2 = (MySqlConnection)conn;
             MySqlCommand mycommand = new MySqlCommand(cmd, conn2);
             if (mycommand.ExecuteScalar() == System.DBNull.Value)
             {
-                myReader = string.Empty;
+                result = string.Empty;
             }
             else
             {
-                myReader = Convert.ToString(mycommand.ExecuteScalar());
+                result = Convert.ToString(mycommand.ExecuteScalar());
             }
         }
 
-        public static void readfill(IDbConnection conn, ref double myReader, string cmd) /* 返回单一结果 */
+        public static void readfill(IDbConnection conn, ref double result, string cmd) /* 返回单一结果 */
         {
             MySqlConnection conn2 = (MySqlConnection)conn;
             MySqlCommand mycommand = new MySqlCommand(cmd, conn2);
             if (mycommand.ExecuteScalar() == System.DBNull.Value)
             {
-                myReader = 0;
+                result = 0;
             }
             else
             {
-                myReader = Convert.ToDouble(mycommand.ExecuteScalar());
+                result = Convert.ToDouble(mycommand.ExecuteScalar());
             }
         }
     }
