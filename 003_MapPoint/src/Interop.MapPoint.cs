@@ -4,7 +4,7 @@ namespace MapPoint {
     
     
     [System.Runtime.InteropServices.GuidAttribute("95621048-6F1C-46CB-AE15-16991D4869BE")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4288)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(4288)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface Toolbars : System.Collections.IEnumerable {
         
@@ -46,7 +46,7 @@ namespace MapPoint {
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(-4)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)(64)))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(64)]
         [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler" +
             ", CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d" +
             "50a3a")]
@@ -68,7 +68,7 @@ namespace MapPoint {
     /// carrying the same DispId as its property.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("25EFD1D9-B3A1-4778-A019-A42112372B79")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4288)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(4288)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface Waypoint {
         
@@ -265,7 +265,7 @@ namespace MapPoint {
     /// route visits each stop.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("31851F93-AFE6-11D2-A3C9-00C04F72F340")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4288)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(4288)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface Waypoints : System.Collections.IEnumerable {
         
@@ -304,7 +304,7 @@ namespace MapPoint {
         Waypoint get_Item([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object Index);
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(-4)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)(64)))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(64)]
         [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler" +
             ", CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d" +
             "50a3a")]
@@ -342,8 +342,8 @@ namespace MapPoint {
     /// server raises these events by DispId and the member order does not matter.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("91848759-5033-4956-8E9C-B840F11C6045")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4096)))]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(4096)]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(2)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface _ApplicationEvents {
         
@@ -384,8 +384,8 @@ namespace MapPoint {
     /// event is bound by the DispId on its member.
     /// </summary>
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(2)))]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4096)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(2)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(4096)]
     [System.Runtime.InteropServices.GuidAttribute("9D262766-5AE9-4AB9-83A4-26E607F9A7C3")]
     public interface _IMappointCtrlEvents {
         

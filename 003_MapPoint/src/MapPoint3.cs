@@ -40,7 +40,7 @@ namespace MapPoint
     /// through the vtable, so members must stay in this order; reordering or inserting one shifts
     /// every later slot and calls the wrong native method.
     /// </summary>
-    [ComImport, TypeLibType((short) 4288), Guid("8AA806BB-4F9F-44FF-A139-B766361403BA")]
+    [ComImport, TypeLibType(4288), Guid("8AA806BB-4F9F-44FF-A139-B766361403BA")]
     public interface PageSetup
     {
         /// <summary>
@@ -74,7 +74,7 @@ namespace MapPoint
         double RoutePageBreakTime { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x600200b)] get; [param: In] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x600200b)] set; }
     }
 
-    [ComImport, TypeLibType((short) 4288), Guid("92749A3A-053D-4C1A-B785-36AB5226AC3C")]
+    [ComImport, TypeLibType(4288), Guid("92749A3A-053D-4C1A-B785-36AB5226AC3C")]
     public interface PlaceCategories : IEnumerable
     {
         [DispId(0x6000011)]
@@ -92,7 +92,7 @@ namespace MapPoint
         /// member from browsers without affecting binding.
         /// </summary>
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef=typeof(EnumeratorToEnumVariantMarshaler))]
-        [TypeLibFunc((short) 0x40), DispId(-4), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+        [TypeLibFunc(0x40), DispId(-4), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         IEnumerator GetEnumerator();
         /// <summary>
         /// DispId 0 makes this the default member. The index goes as a VARIANT by reference, so the
@@ -109,7 +109,7 @@ namespace MapPoint
         GeoTriState Visible { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6000116)] get; [param: In] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6000116)] set; }
     }
 
-    [ComImport, TypeLibType((short) 4288), Guid("61CD43DD-8484-4177-A294-AB00B71F7F6E")]
+    [ComImport, TypeLibType(4288), Guid("61CD43DD-8484-4177-A294-AB00B71F7F6E")]
     public interface PlaceCategory
     {
         [DispId(0x6000011)]
@@ -135,7 +135,7 @@ namespace MapPoint
         int Index { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x600001e)] get; }
     }
 
-    [ComImport, Guid("34B0F619-37E1-4C76-A6DA-69BF75A5D3DE"), TypeLibType((short) 4288)]
+    [ComImport, Guid("34B0F619-37E1-4C76-A6DA-69BF75A5D3DE"), TypeLibType(4288)]
     public interface Pushpin
     {
         [DispId(0x6000011)]
@@ -170,7 +170,7 @@ namespace MapPoint
         /// <summary>
         /// Hidden in the type library like the enumerator; it can still be called normally.
         /// </summary>
-        [DispId(0x6020018), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+        [DispId(0x6020018), TypeLibFunc(0x40), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void GoTo();
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x602001f)]
         void Select();
@@ -187,7 +187,7 @@ namespace MapPoint
         bool MoveTo([In, MarshalAs(UnmanagedType.Interface)] DataSet NewDataSet);
     }
 
-    [ComImport, TypeLibType((short) 4288), Guid("BF5745A2-65B9-464E-8BC6-24AD5B3953A5")]
+    [ComImport, TypeLibType(4288), Guid("BF5745A2-65B9-464E-8BC6-24AD5B3953A5")]
     public interface Recordset
     {
         [DispId(0x6000011)]
