@@ -231,7 +231,7 @@ namespace postool
         
         
 
-        public static void readdfill(IDbConnection conn, ref double myReader, String cmd)
+        public static void readdfill(IDbConnection conn, ref double result, String cmd)
         {
             GlobalFunctions.WriteDebugLog(" Read Fill: " + cmd);
 
@@ -241,9 +241,9 @@ namespace postool
             // ExecuteScalar runs twice, so the query is executed twice; a DBNull result reads as
             // 0.0, while no row at all gives null and reaches Convert, which yields 0.
             if (mydataCmd.ExecuteScalar() == DBNull.Value)
-                myReader = 0.0;
+                result = 0.0;
             else
-                myReader = Convert.ToDouble(mydataCmd.ExecuteScalar());
+                result = Convert.ToDouble(mydataCmd.ExecuteScalar());
         }//readdfill
 
         /// <summary>
@@ -335,7 +335,7 @@ namespace postool
         }// UpdateDBNew
 
         // Read data method
-        public static void readfill(IDbConnection conn, ref int myReader, String cmd)
+        public static void readfill(IDbConnection conn, ref int result, String cmd)
         {
             GlobalFunctions.WriteDebugLog(" readfill Integer: " + cmd);
 
@@ -344,13 +344,13 @@ namespace postool
 
             // A DBNull result reads as 0; the query runs a second time to read a non-null value.
             if (mydataCmd.ExecuteScalar() == DBNull.Value)
-                myReader = 0;
+                result = 0;
             else
-                myReader = Convert.ToInt32(mydataCmd.ExecuteScalar());
+                result = Convert.ToInt32(mydataCmd.ExecuteScalar());
         }//readfill
 
 
-        public static void readfill(IDbConnection conn, ref String myReader, String cmd)
+        public static void readfill(IDbConnection conn, ref String result, String cmd)
         {
             GlobalFunctions.WriteDebugLog(" readfill String: " + cmd);
 
@@ -359,13 +359,13 @@ namespace postool
 
             // DBNull reads as an empty string.
             if (mydataCmd.ExecuteScalar() == DBNull.Value)
-                myReader = String.Empty;
+                result = String.Empty;
             else
-                myReader = Convert.ToString(mydataCmd.ExecuteScalar());
+                result = Convert.ToString(mydataCmd.ExecuteScalar());
         }//readfill
 
 
-        public static void readfill(IDbConnection conn, ref double myReader, String cmd)
+        public static void readfill(IDbConnection conn, ref double result, String cmd)
         {
             GlobalFunctions.WriteDebugLog(" readfill Double: " + cmd);
 
@@ -374,9 +374,9 @@ namespace postool
 
             // DBNull reads as 0.0; the query runs twice like the integer overload.
             if (mydataCmd.ExecuteScalar() == DBNull.Value)
-                myReader = 0.0;
+                result = 0.0;
             else
-                myReader = Convert.ToDouble(mydataCmd.ExecuteScalar());
+                result = Convert.ToDouble(mydataCmd.ExecuteScalar());
         }//readfill
 
         /// <summary>

@@ -171,18 +171,18 @@ namespace postool
 			this.button2_Click(sender,e);
 		}
 
-		public bool ExeclsqlFile(string strPatch)
+		public bool ExeclsqlFile(string strPath)
 		{
 			try
 			{
-				FileStream MyFileStream = new FileStream(strPatch, FileMode.Open, FileAccess.Read);
-				StreamReader MyStreanReader = new StreamReader(MyFileStream,Encoding.ASCII);
-				for(string strSql=MyStreanReader.ReadLine();strSql != null ;strSql=MyStreanReader.ReadLine())
+				FileStream MyFileStream = new FileStream(strPath, FileMode.Open, FileAccess.Read);
+				StreamReader MyStreamReader = new StreamReader(MyFileStream,Encoding.ASCII);
+				for(string strSql=MyStreamReader.ReadLine();strSql != null ;strSql=MyStreamReader.ReadLine())
 				{
 					if ( strSql.IndexOf("SQL_MODE=") != (-1) 
 						|| strSql.IndexOf("/*!") != (-1))
 					{
-						MyStreanReader.Close();
+						MyStreamReader.Close();
 						MyFileStream.Close();
 						return false;
 					}
@@ -194,7 +194,7 @@ namespace postool
 						System.Threading.Thread.Sleep(1000);
 					}
 				}
-				MyStreanReader.Close();
+				MyStreamReader.Close();
 				MyFileStream.Close();
 				return true;
 			}
@@ -238,8 +238,8 @@ namespace postool
 			catch{}
 
             Process[] mys = Process.GetProcessesByName("mysqld");
-            this.btStartMysql.Enabled = (mys.Length == 0) ? true : false;
-            this.btStopMysql.Enabled = (mys.Length > 0) ? true : false;
+            this.btStartMysql.Enabled = mys.Length == 0;
+            this.btStopMysql.Enabled = mys.Length > 0;
             setpath(mys);
 		}
 
@@ -300,13 +300,13 @@ namespace postool
 			MyConnection.ConnectionString = GlobalLib.connStr;
 			MyConnection.Open();
 
-			string sysDtime = "";
+			string bossPw = "";
             string sql = "select password from employee where staffid = 0";
-			GlobalLib.readfill(MyConnection,ref sysDtime,sql);
+			GlobalLib.readfill(MyConnection,ref bossPw,sql);
 			
 			MyConnection.Close();
 
-			MessageBox.Show(sysDtime);
+			MessageBox.Show(bossPw);
 		}
 
 		private void chMultSele_CheckedChanged(object sender, System.EventArgs e)
@@ -319,8 +319,8 @@ namespace postool
             CNN.Execute("net start mysql", 1);
                  
             Process[] mys = Process.GetProcessesByName("mysqld");
-            this.btStartMysql.Enabled = (mys.Length == 0) ? true : false;
-            this.btStopMysql.Enabled = (mys.Length > 0) ? true : false;
+            this.btStartMysql.Enabled = mys.Length == 0;
+            this.btStopMysql.Enabled = mys.Length > 0;
             setpath(mys);
         }
 
@@ -377,8 +377,8 @@ namespace postool
         {
             CNN.Execute("net stop mysql", 1);
             Process[] mys = Process.GetProcessesByName("mysqld");
-            this.btStartMysql.Enabled = (mys.Length == 0) ? true : false;
-            this.btStopMysql.Enabled = (mys.Length > 0) ? true : false;
+            this.btStartMysql.Enabled = mys.Length == 0;
+            this.btStopMysql.Enabled = mys.Length > 0;
             setpath(mys);
         }
 		
@@ -410,7 +410,7 @@ namespace postool
 					string cmdComm=strCmd.ToString();
 
 					strFilePath=textBox3.Text.Trim()+"\\";	
-					string iii=CNN.StartCmd(strFilePath,cmdComm);
+					CNN.StartCmd(strFilePath,cmdComm);
 					MessageBox.Show("数据库已成功备份到 " + strFileName + " 文件中","提示",MessageBoxButtons.OK,MessageBoxIcon.Information);
 				}
 			}
@@ -451,7 +451,7 @@ namespace postool
 					DialogResult msgresult = MessageBox.Show("您是否真的想覆盖以前的数据库吗？那么以前的数据库数据将丢失！！！","警告",MessageBoxButtons.YesNo,MessageBoxIcon.Warning);
 					if (msgresult==DialogResult.Yes)
 					{
-						string iii=CNN.StartCmd(strFilePath,cmdComm);
+						CNN.StartCmd(strFilePath,cmdComm);
 						MessageBox.Show("数据库还原完成！");
 					}
 				}
@@ -740,7 +740,7 @@ namespace postool
             mywriter.Flush();
  
         }
-        private int ImportFile(string strPatch,  int recNum,StreamWriter mywriter)
+        private int ImportFile(string strPath,  int recNum,StreamWriter mywriter)
         {
             string Name = "";
             string Street = "";
@@ -750,15 +750,15 @@ namespace postool
             string zip = "";
             try
             {
-                FileStream MyFileStream = new FileStream(strPatch, FileMode.Open, FileAccess.Read);
-                StreamReader MyStreanReader = new StreamReader(MyFileStream, Encoding.ASCII);
+                FileStream MyFileStream = new FileStream(strPath, FileMode.Open, FileAccess.Read);
+                StreamReader MyStreamReader = new StreamReader(MyFileStream, Encoding.ASCII);
 
-                string txtLineValue = MyStreanReader.ReadLine();
+                string txtLineValue = MyStreamReader.ReadLine();
                 string[] LineData1 = txtLineValue.Split(",".ToCharArray());
                 DtCustInfo.Clear();
                 DtCustInfo.AcceptChanges();
 
-                txtLineValue = MyStreanReader.ReadLine();
+                txtLineValue = MyStreamReader.ReadLine();
                 while (txtLineValue != null)
                 {
 
@@ -790,11 +790,11 @@ namespace postool
                         DtCustInfo.Rows.Add(dr);
                         DtCustInfo.AcceptChanges();
                     }
-                    txtLineValue = MyStreanReader.ReadLine();
+                    txtLineValue = MyStreamReader.ReadLine();
                 }
 
 
-                MyStreanReader.Close();
+                MyStreamReader.Close();
                 MyFileStream.Close();
 
                 string cc = ",";
