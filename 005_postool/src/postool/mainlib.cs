@@ -174,7 +174,7 @@ namespace postool
                 GlobalLib.UpdateDB(conn, sql, null);
             }
             //菜單類別
-            int intHour = Convert.ToInt32(DateTime.Now.Hour.ToString());
+            int intHour = DateTime.Now.Hour;
             sql = "select * from MenuCatagory where StartTime <= " + intHour + " and EndTime >=" + intHour + " order by ShowSeq asc,MenuCatagoryID asc";
             CNN.menucattable = GlobalLib.TableFill(conn, sql, null);
 
@@ -334,7 +334,7 @@ namespace postool
         #region public static void loadMenuCatagory(ref IDbConnection conn)
         public static void loadMenuCatagory(ref IDbConnection conn)
         {
-            int intHour = Convert.ToInt32(DateTime.Now.Hour.ToString());
+            int intHour = DateTime.Now.Hour;
             // The categories open at this hour, replacing the table that loadMENUtable built.
             string sql = "select * from menucatagory where StartTime <= " + intHour + " and EndTime >=" + intHour + " order by ShowSeq, MenuCatagoryID";
 
