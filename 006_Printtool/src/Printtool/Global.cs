@@ -305,10 +305,9 @@ namespace Printtool
             string sqlstatement = "Select * from description";
             descriptiontb = GlobalLib.TableFill(sqlconn, sqlstatement, null);
 
-            DataTable dt = descriptiontb;
             // The description table is keyed on its ID column so rows can be found by key. The
             // connection is closed once the table is filled.
-            dt.PrimaryKey = new DataColumn[] { descriptiontb.Columns["ID"] };
+            descriptiontb.PrimaryKey = new DataColumn[] { descriptiontb.Columns["ID"] };
             sqlconn.Close();
 
             // Printer numbers are taken only from the first description row. With no rows,

@@ -173,14 +173,14 @@ namespace Printtool
             }
         }
 
-        public static void readdfill(System.Data.IDbConnection conn, ref double myReader, string cmd)
+        public static void readdfill(System.Data.IDbConnection conn, ref double result, string cmd)
         {
             MySqlConnection myconn = (MySqlConnection)conn;
             MySqlCommand mycmd = new MySqlCommand(cmd, myconn);
             if (mycmd.ExecuteScalar() == System.DBNull.Value)
-                myReader = 0;
+                result = 0;
             else
-                myReader = Convert.ToDouble(mycmd.ExecuteScalar());
+                result = Convert.ToDouble(mycmd.ExecuteScalar());
         }
 
         public static int UpdateDB(System.Data.IDbConnection conn, string cmd, System.Data.IDbTransaction trans)
@@ -226,36 +226,36 @@ namespace Printtool
             return mycmd.ExecuteNonQuery();
         }
 
-        public static void readfill(System.Data.IDbConnection conn, ref int myReader, string cmd)
+        public static void readfill(System.Data.IDbConnection conn, ref int result, string cmd)
         {
             MySqlConnection myconn = (MySqlConnection)conn;
             MySqlCommand mycmd = new MySqlCommand(cmd, myconn);
             // NULL or no row both give 0.
             if (mycmd.ExecuteScalar() == System.DBNull.Value)
-                myReader = 0;
+                result = 0;
             else
-                myReader = Convert.ToInt32(mycmd.ExecuteScalar());
+                result = Convert.ToInt32(mycmd.ExecuteScalar());
         }
 
-        public static void readfill(System.Data.IDbConnection conn, ref string myReader, string cmd)
+        public static void readfill(System.Data.IDbConnection conn, ref string result, string cmd)
         {
             MySqlConnection myconn = (MySqlConnection)conn;
             MySqlCommand mycmd = new MySqlCommand(cmd, myconn);
             // Convert.ToString(null) is also empty, so no row gives "" as well.
             if (mycmd.ExecuteScalar() == System.DBNull.Value)
-                myReader = string.Empty;
+                result = string.Empty;
             else
-                myReader = Convert.ToString(mycmd.ExecuteScalar());
+                result = Convert.ToString(mycmd.ExecuteScalar());
         }
 
-        public static void readfill(System.Data.IDbConnection conn, ref double myReader, string cmd)
+        public static void readfill(System.Data.IDbConnection conn, ref double result, string cmd)
         {
             MySqlConnection myconn = (MySqlConnection)conn;
             MySqlCommand mycmd = new MySqlCommand(cmd, myconn);
             if (mycmd.ExecuteScalar() == System.DBNull.Value)
-                myReader = 0;
+                result = 0;
             else
-                myReader = Convert.ToDouble(mycmd.ExecuteScalar());
+                result = Convert.ToDouble(mycmd.ExecuteScalar());
         }
 
         public static void GetStructionInfo(System.Data.IDbConnection conn, string cmd, ArrayList mylist)
